@@ -39,7 +39,7 @@ Public Class Form1
     End Sub
 
     Private Sub menuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuHelp.Click
-        Help.ShowHelp(Me, System.Windows.Forms.Application.StartupPath() & "\helpfile.chm")
+        Help.ShowHelp(Me, System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath(), "helpfile.chm"))
     End Sub
 
     Private Sub menuAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuAbout.Click

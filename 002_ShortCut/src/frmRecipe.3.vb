@@ -441,7 +441,7 @@ Partial Public Class frmRecipe
                tbRecipe.Rows(rowID)("Symbol") <> "" Then
                 ' Symbol files are named FCSYM plus the stored value plus .bmp in the startup
                 ' folder; a missing file throws and the remaining fields are left unfilled.
-                pbSymbol.Image = Image.FromFile(Application.StartupPath & "\FCSYM" & tbRecipe.Rows(rowID)("Symbol") & ".bmp")
+                pbSymbol.Image = Image.FromFile(Path.Combine(Application.StartupPath, "FCSYM" & tbRecipe.Rows(rowID)("Symbol") & ".bmp"))
 
             Else
                 pbSymbol.Image = Nothing

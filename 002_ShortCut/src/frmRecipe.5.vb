@@ -179,7 +179,7 @@ Partial Public Class frmRecipe
                 If pfrm.symbolID <> "" Then
                     ' The image is loaded from FCSYM followed by the symbol id and .bmp in the
                     ' application folder.
-                    pbSymbol.Image = Image.FromFile(Application.StartupPath & "\FCSYM" & pfrm.symbolID & ".bmp")
+                    pbSymbol.Image = Image.FromFile(Path.Combine(Application.StartupPath, "FCSYM" & pfrm.symbolID & ".bmp"))
                 Else
                     pbSymbol.Image = Nothing
                 End If

@@ -1,0 +1,130 @@
+' Part of the Jet stand-in (see OleDbConnection.vb): a parameter and the command's list of them.
+Imports System.Data.Common
+
+Namespace Global.System.Data.OleDb
+    Public Class OleDbParameter
+        Inherits DbParameter
+
+        Public Sub New()
+            MyBase.New()
+        End Sub
+
+        Public Sub New(ByVal name As String, ByVal value As Object)
+            MyBase.New()
+            ParameterName = name
+            Me.Value = value
+        End Sub
+
+        Public Overrides Property DbType As DbType = DbType.Object
+        Public Overrides Property Direction As ParameterDirection = ParameterDirection.Input
+        Public Overrides Property IsNullable As Boolean
+        Public Overrides Property ParameterName As String = ""
+        Public Overrides Property Size As Integer
+        Public Overrides Property SourceColumn As String = ""
+        Public Overrides Property SourceColumnNullMapping As Boolean
+        Public Overrides Property SourceVersion As DataRowVersion = DataRowVersion.Current
+        Public Overrides Property Value As Object
+
+        Public Overrides Sub ResetDbType()
+            DbType = DbType.Object
+        End Sub
+    End Class
+
+    Public Class OleDbParameterCollection
+        Inherits DbParameterCollection
+
+        Private ReadOnly _items As New List(Of OleDbParameter)()
+
+        Public Overloads Function Add(ByVal value As OleDbParameter) As OleDbParameter
+            _items.Add(value)
+            Return value
+        End Function
+
+        Public Function AddWithValue(ByVal parameterName As String, ByVal value As Object) As OleDbParameter
+            Return Add(New OleDbParameter(parameterName, value))
+        End Function
+
+        Public Overloads Overrides Function Add(ByVal value As Object) As Integer
+            _items.Add(CType(value, OleDbParameter))
+            Return _items.Count - 1
+        End Function
+
+        Public Overrides Sub AddRange(ByVal values As Array)
+            For Each value As Object In values
+                Add(value)
+            Next
+        End Sub
+
+        Public Overrides Sub Clear()
+            _items.Clear()
+        End Sub
+
+        Public Overloads Overrides Function Contains(ByVal value As Object) As Boolean
+            Return _items.Contains(TryCast(value, OleDbParameter))
+        End Function
+
+        Public Overloads Overrides Function Contains(ByVal value As String) As Boolean
+            Return IndexOf(value) >= 0
+        End Function
+
+        Public Overrides Sub CopyTo(ByVal array As Array, ByVal index As Integer)
+            CType(_items, ICollection).CopyTo(array, index)
+        End Sub
+
+        Public Overrides ReadOnly Property Count() As Integer
+            Get
+                Return _items.Count
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property SyncRoot() As Object
+            Get
+                Return CType(_items, ICollection).SyncRoot
+            End Get
+        End Property
+
+        Public Overrides Function GetEnumerator() As IEnumerator
+            Return _items.GetEnumerator()
+        End Function
+
+        Public Overloads Overrides Function IndexOf(ByVal value As Object) As Integer
+            Return _items.IndexOf(TryCast(value, OleDbParameter))
+        End Function
+
+        Public Overloads Overrides Function IndexOf(ByVal parameterName As String) As Integer
+            Return _items.FindIndex(Function(p) p.ParameterName = parameterName)
+        End Function
+
+        Public Overrides Sub Insert(ByVal index As Integer, ByVal value As Object)
+            _items.Insert(index, CType(value, OleDbParameter))
+        End Sub
+
+        Public Overrides Sub Remove(ByVal value As Object)
+            _items.Remove(CType(value, OleDbParameter))
+        End Sub
+
+        Public Overloads Overrides Sub RemoveAt(ByVal index As Integer)
+            _items.RemoveAt(index)
+        End Sub
+
+        Public Overloads Overrides Sub RemoveAt(ByVal parameterName As String)
+            _items.RemoveAt(IndexOf(parameterName))
+        End Sub
+
+        Protected Overloads Overrides Function GetParameter(ByVal index As Integer) As DbParameter
+            Return _items(index)
+        End Function
+
+        Protected Overloads Overrides Function GetParameter(ByVal parameterName As String) As DbParameter
+            Return _items(IndexOf(parameterName))
+        End Function
+
+        Protected Overloads Overrides Sub SetParameter(ByVal index As Integer, ByVal value As DbParameter)
+            _items(index) = CType(value, OleDbParameter)
+        End Sub
+
+        Protected Overloads Overrides Sub SetParameter(ByVal parameterName As String, ByVal value As DbParameter)
+            _items(IndexOf(parameterName)) = CType(value, OleDbParameter)
+        End Sub
+    End Class
+End Namespace
