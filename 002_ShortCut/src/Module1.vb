@@ -102,10 +102,12 @@ Friend Module Module1
                 buff += st.Substring(0, ds + 1)
                 st = st.Substring(ds + 1)
             Else
-                ' A single word longer than the width is cut at the width.
+                ' A single word longer than the width is cut after length characters. The words
+                ' waiting in buff are written first, and the cut piece then ends a line of its own.
                 If ds > length Then
-                    temp = temp & vbCrLf & st.Substring(0, length) & " "
-                    st = st.Substring(length + 1)
+                    temp = temp & buff & vbCrLf
+                    buff = st.Substring(0, length) & " "
+                    st = st.Substring(length)
                 Else
                     temp = temp & buff & vbCrLf
                     buff = ""
