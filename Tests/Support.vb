@@ -105,7 +105,8 @@ Friend Module Support
                                        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                            If open.Modal AndAlso open.Visible AndAlso seen.Add(open) Then
                                                answered.Add(AllText(open))
-                                               answer(open)
+                                               ' Answered after the tick, so a box the answer opens is answered in turn.
+                                               open.BeginInvoke(New MethodInvoker(Sub() answer(open)))
                                            End If
                                        Next
                                    End Sub
