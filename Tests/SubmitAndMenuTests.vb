@@ -34,7 +34,8 @@ Public Class SubmitAndMenuTests
         Directory.CreateDirectory("C:/Temp")
         Using start As New frmStart()
             start.Show()
-            Dim said As List(Of String) = Submit(start, "Ann" & vbCrLf & "Bob")
+            ' Typed under Mono, the lines of a text box end with a line feed alone.
+            Dim said As List(Of String) = Submit(start, "Ann" & vbLf & "Bob")
             Assert.Contains("copied to Drive A", said(2))
             Assert.Contains("3 recipes were copied", said(3))
             Assert.Equal({"Ann" & vbCrLf & "Bob|Cy"}, Rows("SELECT Typist,ProofReader FROM OPPINQ"))

@@ -47,8 +47,9 @@ Public Class frmFinal
             Cursor.Current = Cursors.WaitCursor
             Dim cnDB As New OleDb.OleDbConnection(strConn)
             Dim sqlComm As New OleDb.OleDbCommand("UPDATE OPPINQ SET Typist=?,ProofReader=? WHERE id=1", cnDB)
-            sqlComm.Parameters.AddWithValue("Typist", txtTypist.Text.Trim)
-            sqlComm.Parameters.AddWithValue("ProofReader", txtProofReader.Text.Trim)
+            ' Each name ends with CrLf, as buildSum splits them, whatever line ending the box uses.
+            sqlComm.Parameters.AddWithValue("Typist", String.Join(vbCrLf, txtTypist.Lines).Trim)
+            sqlComm.Parameters.AddWithValue("ProofReader", String.Join(vbCrLf, txtProofReader.Lines).Trim)
             cnDB.Open()
             sqlComm.ExecuteNonQuery()
             cnDB.Close()
