@@ -252,7 +252,7 @@ Partial Class frmCategory
         Me.dgDivider.ColumnHeadersVisible = False
         Me.dgDivider.DataMember = ""
         Me.dgDivider.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.dgDivider.ForeColor = System.Drawing.Color.White
+        Me.dgDivider.ForeColor = System.Drawing.Color.Black
         Me.dgDivider.GridLineColor = System.Drawing.Color.White
         Me.dgDivider.GridLineStyle = System.Windows.Forms.DataGridLineStyle.None
         Me.dgDivider.HeaderBackColor = System.Drawing.Color.White
