@@ -55,11 +55,13 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub PrintRecipeWritesTheRecipeWithLongLinesWrappedAt68()
+    Public Sub PrintRecipeKeepsTypedLinesWholeAndWrapsLongLinesAt68()
         FreshBook()
         ColorBook()
         Dim longLine As String = String.Join(" ", Enumerable.Repeat("stir gently", 10))
-        AddRecipe(1, "BEAN SOUP", 1, "1 c. beans", longLine)
+        ' Typed as Mono's text box ends lines: a line feed alone, 77 characters in all.
+        Dim typed As String() = {"2 c. flour", "1 Tbsp. baking powder", "1/4 c. sugar", "1/2 c. butter", "2/3 c. milk", "1 egg"}
+        AddRecipe(1, "BEAN SOUP", 1, String.Join(vbLf, typed), longLine)
         Using screen As New frmRecipe()
             screen.Show()
             screen.txtEditRecipe.Text = "1"
@@ -69,8 +71,8 @@ Public Class ReportTests
         End Using
         Dim recipe As String() = Report("recipe.txt")
         Assert.Equal("Section: A - Soups", recipe(5))
-        Assert.Equal({"BEAN SOUP", "( Hearty )", "", "1 c. beans", ""}, recipe.Skip(8).Take(5))
-        Dim method As String() = recipe.Skip(13).TakeWhile(Function(l) l <> "").ToArray()
+        Assert.Equal({"BEAN SOUP", "( Hearty )", ""}.Concat(typed).Concat({""}), recipe.Skip(8).Take(10))
+        Dim method As String() = recipe.Skip(18).TakeWhile(Function(l) l <> "").ToArray()
         Assert.Equal(longLine, String.Join(" ", method))
         Assert.All(method, Sub(l) Assert.True(l.Length <= 69))
         Assert.True(method.Length > 1)

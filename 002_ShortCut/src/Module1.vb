@@ -75,8 +75,10 @@ Friend Module Module1
         Dim p As Integer
         Dim temp As String
 
-        length = length + 1
         st = st.Trim()
+        ' Each line that a line feed ends is wrapped on its own, and the line feed stays.
+        If st.Contains(vbLf) Then Return String.Join(vbLf, Array.ConvertAll(st.Split(CChar(vbLf)), Function(line) WordWrap(line, length)))
+        length = length + 1
         buff = ""
         frstln = False
         temp = ""
