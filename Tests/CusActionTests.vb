@@ -38,16 +38,15 @@ Public Class CusActionTests
     End Sub
 
     <Fact>
-    Public Sub ShortcutsAreSavedInTheFolderGivenNamingTheirTarget()
+    Public Sub ShortcutsAreSavedInTheFolderGivenAndRemovedFromIt()
         Dim desktop As String = NewFolder()
         Using action As New CusAction.Form1()
             Assert.True(action.CreateShortCutOnDesktop(desktop, "/opt/shortcut/ShortCut.exe", "", ""))
             Dim link As String() = File.ReadAllLines(desktop & "MyNewShortcut.lnk")
             Assert.Contains("TargetPath=/opt/shortcut/ShortCut.exe", link)
             Assert.Contains("WorkingDirectory=" & desktop, link)
-            File.Delete(desktop & "MyNewShortcut.lnk")
             Assert.True(action.RemoveShortCutOnDesktop(desktop, "/opt/shortcut/ShortCut.exe", "", ""))
-            Assert.True(File.Exists(desktop & "MyNewShortcut.lnk"))
+            Assert.False(File.Exists(desktop & "MyNewShortcut.lnk"))
         End Using
     End Sub
 End Class

@@ -83,20 +83,10 @@ Partial Public Class Form1
     Public Function RemoveShortCutOnDesktop(ByVal TargetFolder As String, ByVal TargetFile As String, ByVal userID As String, ByVal passWord As String) As Boolean
         Try
             Dim strTargetFolder As String = TargetFolder
-            Dim WSHShell As New IWshRuntimeLibrary.WshShellClass()
-            Dim WshShortcutMyNewShortCut As IWshRuntimeLibrary.IWshShortcut
-
-            WshShortcutMyNewShortCut = WSHShell.CreateShortcut(strTargetFolder & "MyNewShortcut.lnk")
-            With WshShortcutMyNewShortCut
-                .TargetPath = TargetFile
-                .WindowStyle = 1
-                .Description = "Shotcut DEMO"
-                .WorkingDirectory = strTargetFolder
-                .Save()
-            End With
+            System.IO.File.Delete(strTargetFolder & "MyNewShortcut.lnk")
             RemoveShortCutOnDesktop = True
         Catch ex As Exception
-            MessageBox.Show("We got an error creating the shortcut" & vbCrLf & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("We got an error removing the shortcut" & vbCrLf & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             RemoveShortCutOnDesktop = False
         End Try
     End Function
@@ -119,9 +109,9 @@ Partial Public Class Form1
                 SnCRegData = SnCRegMicro.OpenSubKey("DataAccess")
                 If Not SnCRegData Is Nothing Then
                     sCurrVer = SnCRegData.GetValue("FullInstallVer", "0.00")
-                    ' This compares the two versions as strings, not as numbers, so "2.8" counts
-                    ' as at least "2.10". A missing value reads as "0.00".
-                    If sCurrVer >= sVersion Then
+                    ' This compares the two versions part by part as numbers, so "2.8" is older
+                    ' than "2.10". A missing value reads as "0.00".
+                    If New Version(sCurrVer) >= New Version(sVersion) Then
                         Install_MDAC = False
                     End If
                     SnCRegData.Close()
