@@ -76,6 +76,23 @@ Public Class RecipeTests
         End Using
         Dim recipe As String = Rows("SELECT id FROM CusRecipes WHERE Title='SHORTCAKE' AND MultiPart='Y'").Single()
         Assert.Equal({"Cake|2 c. flour|Bake.", "Topping|1 qt. berries|Spoon over."}, Rows("SELECT Subheading,Ingredients,Method FROM CusRecipeTemp WHERE RecipeID=" & recipe & " ORDER BY id"))
+
+        ' On the first of two recipes, a part typed in the blank part is saved by stepping back,
+        ' and stepping back again saves it no second time.
+        AddRecipe(1, "SOUP", 2)
+        Using screen As frmRecipe = OpenRecipes()
+            screen.txtEditRecipe.Text = "1"
+            PressEnter(screen, "txtEditRecipe_KeyDown")
+            Click(screen, "btnNextpart_Click")
+            Click(screen, "btnNextpart_Click")
+            Assert.Equal("3", screen.lblMultiNum.Text)
+            screen.txtSubheading.Text = "Sauce"
+            Click(screen, "btnPreRecipe_Click")
+            Click(screen, "btnPreRecipe_Click")
+            Click(screen, "btnNextpart_Click")
+            Click(screen, "Exit_Click")
+        End Using
+        Assert.Equal({"Cake", "Topping", "Sauce"}, Rows("SELECT Subheading FROM CusRecipeTemp WHERE RecipeID=" & recipe & " ORDER BY id"))
     End Sub
 
     <Fact>
@@ -85,6 +102,9 @@ Public Class RecipeTests
         AddRecipe(1, "ONE", 1, "a")
         AddRecipe(1, "TWO", 2, "b")
         AddRecipe(1, "THREE", 3, "c")
+        For n As Integer = 4 To 10
+            AddRecipe(1, "R" & n, n)
+        Next
         Using screen As frmRecipe = OpenRecipes()
             screen.txtEditRecipe.Text = "2"
             PressEnter(screen, "txtEditRecipe_KeyDown")
@@ -96,6 +116,11 @@ Public Class RecipeTests
             Click(screen, "btnPreRecipe_Click")
             Assert.Equal("ONE", screen.txtTitle.Text)
             Assert.Equal("1", screen.lblRecipeNum.Text)
+
+            screen.txtEditRecipe.Text = ""
+            TypeInto(screen.txtEditRecipe, "10")
+            PressEnter(screen, "txtEditRecipe_KeyDown")
+            Assert.Equal("R10", screen.txtTitle.Text)
         End Using
         Assert.Equal({"b and more"}, Rows("SELECT Ingredients FROM CusRecipes WHERE Title='TWO'"))
     End Sub
@@ -127,10 +152,19 @@ Public Class RecipeTests
                                                                             screen.txtDelRecipe.Text = "5"
                                                                             PressEnter(screen, "txtDelRecipe_KeyDown")
                                                                             screen.txtToSection.Text = "Z"
+                                                                            screen.txtDelRecipe.Text = "1.5"
+                                                                            PressEnter(screen, "txtDelRecipe_KeyDown")
+                                                                            ' A move number left without Enter, then a valid before number.
+                                                                            screen.txtMoveRecipe.Text = "9"
+                                                                            screen.txtBeforeRecipe.Text = "1"
+                                                                            PressEnter(screen, "txtBeforeRecipe_KeyDown")
                                                                         End Sub)
-            Assert.Equal(2, refused.Count)
+            Assert.Equal(4, refused.Count)
             Assert.Contains("5 is a invalid number!", refused(0))
             Assert.Contains("Invalid section letter.", refused(1))
+            Assert.Contains("1.5 is a invalid number!", refused(2))
+            Assert.Contains("9 is a invalid number!", refused(3))
+            Assert.Equal({"1 - R1", "2 - R3"}, Titles(screen))
         End Using
         Assert.Equal({"R1|1|2", "R3|1|3", "BREAD|2|1", "R4|2|2"}, Rows("SELECT Title,Category,Sequency FROM CusRecipes ORDER BY Category,Sequency"))
         Assert.Equal(3, getSequency(2))
@@ -237,6 +271,22 @@ Public Class RecipeTests
         Dim parts As List(Of String) = Rows("SELECT Subheading,Method FROM CusRecipeTemp ORDER BY id")
         Assert.Equal({"Shortcake|Mix the dry ingredients and cut in the butter. Stir in the milk and bake at 450° for 12 min.",
                       "Topping|Sweeten the berries and spoon over the split shortcakes. Top with whipped cream."}, parts)
+    End Sub
+
+    <Fact>
+    Public Sub PublishersChoiceOpensWithNoFileOrWithASectionOfNoTitles()
+        FreshBook()
+        Using pad As New frmRecpad()
+            Assert.Contains("File not fund!", Answering(DialogResult.OK, Sub() pad.Show()).Single())
+            Assert.Empty(Find(Of ListBox)(pad, "lbSection").Items)
+        End Using
+        File.WriteAllText("recpad.txt", ":1  Soups" & vbLf & vbLf & ":1  Breads" & vbLf & ":2  Corn Bread" & vbLf)
+        Using pad As New frmRecpad()
+            pad.Show()
+            Assert.Empty(Find(Of ListBox)(pad, "lbTitle").Items)
+            Find(Of ListBox)(pad, "lbSection").SelectedIndex = 1
+            Assert.Equal("Corn Bread", Find(Of ListBox)(pad, "lbTitle").Items(0).ToString())
+        End Using
     End Sub
 
     <Fact>

@@ -79,6 +79,24 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub PrintRecipeWritesEveryPartEvenOneWithoutASubheading()
+        FreshBook()
+        ColorBook()
+        Dim cake As Integer = AddRecipe(1, "CAKE", 1)
+        Exec("UPDATE CusRecipes SET MultiPart='Y' WHERE id=" & cake)
+        Exec("INSERT INTO CusRecipeTemp(RecipeID,Subheading,Ingredients,Method) VALUES(" & cake & ",'Cake','2 c. flour','Bake.'),(" & cake & ",NULL,'1 c. cream','Whip.')")
+        Using screen As New frmRecipe()
+            screen.Show()
+            screen.txtEditRecipe.Text = "1"
+            PressEnter(screen, "txtEditRecipe_KeyDown")
+            Assert.Equal(2, ReportOnly(Sub() Click(screen, "btnPrintreicpe_Click")).Count)
+        End Using
+        Dim recipe As String() = Report("recipe.txt")
+        Assert.Equal({"Cake", "", "2 c. flour", "", "Bake.", "", "", "1 c. cream", "", "Whip."}, recipe.Skip(10).Take(10))
+        Assert.Equal("******  END OF REPORT *****", recipe.Last())
+    End Sub
+
+    <Fact>
     Public Sub ProofReportPrintsOneSectionOrAllWithPartsAndWrapping()
         ThreeSectionBook()
         Dim longLine As String = String.Join(" ", Enumerable.Repeat("cream the butter", 8))
@@ -106,14 +124,14 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub PrintPageHandlersTakeAtMost51LinesAndAddAPageOnlyWhenFull()
+    Public Sub PrintPageHandlersTakeAtMost51LinesAndAddAPageOnlyForLinesLeft()
         FreshBook()
         For Each lines As Integer In {50, 51, 103}
             File.WriteAllLines("summary.txt", Enumerable.Range(1, lines).Select(Function(n) "line " & n))
             File.Copy("summary.txt", "recipe.txt", True)
             Using start As New frmStart(), screen As New frmRecipe()
-                Assert.Equal(lines \ 51 + 1, PagesPrinted(start, "Preparetally", "Printtally", "Finishedtally"))
-                Assert.Equal(lines \ 51 + 1, PagesPrinted(screen, "PrepareRecipe", "PrintRecipe", "FinishedRecipe"))
+                Assert.Equal((lines + 50) \ 51, PagesPrinted(start, "Preparetally", "Printtally", "Finishedtally"))
+                Assert.Equal((lines + 50) \ 51, PagesPrinted(screen, "PrepareRecipe", "PrintRecipe", "FinishedRecipe"))
             End Using
         Next
     End Sub
@@ -159,6 +177,8 @@ Public Class ReportTests
             Exec("INSERT INTO CusRecipeTemp(RecipeID,Subheading,Ingredients) VALUES(" & cake & "," & part & ")")
         Next
         Exec("INSERT INTO CusRecipeTemp(RecipeID,Subheading,Ingredients) VALUES(" & soup & ",'Cake','flour'),(" & soup & ",'Cake','flour')")
+        ' A part with no subheading at all, as a part first made by ticking Multi-Part is stored.
+        Exec("INSERT INTO CusRecipeTemp(RecipeID,Subheading,Ingredients) VALUES(" & cake & ",NULL,'milk')")
         ClearDuplicatePart()
         Assert.Equal({"Cake|flour", "|eggs", "|milk"}, Rows("SELECT Subheading,Ingredients FROM CusRecipeTemp WHERE RecipeID=" & cake & " ORDER BY id"))
         Assert.Equal(2, Rows("SELECT id FROM CusRecipeTemp WHERE RecipeID=" & soup).Count)

@@ -100,12 +100,18 @@ Public Class StartAndSetupTests
 
             Dim sections As DataTable = CType(setup.dgDivider.DataSource, DataView).Table
             sections.Select("CategoryID='C'")(0)("Category") = "Pies & Tarts"
+            ' A title typed in the grid's second row, its edit not yet ended when Save is clicked.
+            Dim grid As CurrencyManager = CType(setup.BindingContext(setup.dgDivider.DataSource), CurrencyManager)
+            grid.Position = 1
+            Dim typing As DataRowView = CType(grid.Current, DataRowView)
+            typing.BeginEdit()
+            typing("Category") = "Drinks & Punches"
             Using frame As New Form1()
                 setup.MdiParent = frame
                 Answering(DialogResult.OK, Sub() Click(setup, "btnSave_Click"))
             End Using
         End Using
-        Assert.Equal({"A|Soups", "B|Drinks", "C|Pies & Tarts"}, Rows("SELECT CategoryID,Category FROM CusCategory ORDER BY CategoryID"))
+        Assert.Equal({"A|Soups", "B|Drinks & Punches", "C|Pies & Tarts"}, Rows("SELECT CategoryID,Category FROM CusCategory ORDER BY CategoryID"))
     End Sub
 
     <Fact>

@@ -82,6 +82,24 @@ Public Class SubmitAndMenuTests
     End Sub
 
     <Fact>
+    Public Sub MenuOpensRecipeEntryAndTheProofReportWhenNoPageIsOpen()
+        FreshBook()
+        ColorBook()
+        Using frame As New Form1()
+            frame.Show()
+            Dim said As List(Of String) = Answering(DialogResult.OK, Sub()
+                                                                         frame.MdiChildren.Single().Close()
+                                                                         Click(frame, "menuEdit_Click")
+                                                                         Assert.IsType(Of frmRecipe)(frame.MdiChildren.Single())
+                                                                         frame.MdiChildren.Single().Close()
+                                                                         Click(frame, "menuReport_Click")
+                                                                         Assert.IsType(Of frmProof)(frame.MdiChildren.Single())
+                                                                     End Sub)
+            Assert.Empty(said)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsTheTitleVersionAndCopyright()
         FreshBook()
         Using frame As New Form1()

@@ -93,6 +93,17 @@ Friend Module Support
     End Function
 
     ''' <summary>
+    ''' Types text into a box as the keyboard does, a WM_CHAR message for each character, so the
+    ''' box's own MaxLength applies.
+    ''' </summary>
+    Sub TypeInto(ByVal box As TextBox, ByVal text As String)
+        Dim wndProc As MethodInfo = GetType(TextBoxBase).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+        For Each c As Char In text
+            wndProc.Invoke(box, New Object() {Message.Create(box.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Runs body while a timer hands each modal form it opens, message boxes included, to answer,
     ''' which must close it. Returns the text of the forms answered, in order.
     ''' </summary>

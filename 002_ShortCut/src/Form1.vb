@@ -53,9 +53,8 @@ Public Class Form1
         over = System.Windows.Forms.Cursor.Current
         Try
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-            ' The open child is closed first so only one form fills the frame. With no active
-            ' child this throws, the Catch runs errHandle, and no new form opens.
-            Me.ActiveMdiChild.Close()
+            ' The open child, if any, is closed first so only one form fills the frame.
+            If Not Me.ActiveMdiChild Is Nothing Then Me.ActiveMdiChild.Close()
             Dim frm2 As New frmRecipe
             frm2.MdiParent = Me
             frm2.Width = Me.DisplayRectangle.Width - 8
@@ -72,7 +71,7 @@ Public Class Form1
         over = System.Windows.Forms.Cursor.Current
         Try
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-            Me.ActiveMdiChild.Close()
+            If Not Me.ActiveMdiChild Is Nothing Then Me.ActiveMdiChild.Close()
             Dim frm As New frmProof
             frm.MdiParent = Me
             frm.Width = Me.DisplayRectangle.Width - 8

@@ -164,10 +164,10 @@ Friend Module Module1
                                         ' Column 1 is Subheading and goes into ingArr, and column
                                         ' 2 goes into headArr. RemoveDul takes them in this same
                                         ' order, so its subheading parameter does receive
-                                        ' Subheading.
+                                        ' Subheading. A NULL column reads as blank.
                                         idArr(iCount) = DetailReader(0)
-                                        ingArr(iCount) = DetailReader(1)
-                                        headArr(iCount) = DetailReader(2)
+                                        ingArr(iCount) = IIf(DetailReader.IsDBNull(1), "", DetailReader(1))
+                                        headArr(iCount) = IIf(DetailReader.IsDBNull(2), "", DetailReader(2))
                                         iCount = iCount + 1
                                     End While
                                     RemoveDul(idArr, ingArr, headArr)

@@ -118,7 +118,7 @@ Public Class frmCategory
         Dim cmd As New OleDbCommand(sql, cn)
         cn.Open()
         ' With no OPPINQ row ExecuteScalar returns Nothing and CStr gives "". A value other than Y
-        ' or N, as after Clear, shows "Without Recipe Notes" but leaves both buttons unchecked.
+        ' or N, as after Clear, shows "Without Recipe Notes" and unchecks both buttons.
         recipeNotes = CStr(IIf(IsDBNull(cmd.ExecuteScalar), "", cmd.ExecuteScalar))
         cn.Close()
 
@@ -127,7 +127,8 @@ Public Class frmCategory
             rbNoteY.Checked = True
         Else
             lblSetting.Text &= " Without Recipe Notes"
-            If recipeNotes = "N" Then rbNoteN.Checked = True
+            rbNoteN.Checked = (recipeNotes = "N")
+            rbNoteY.Checked = False
         End If
 
     End Sub
@@ -539,8 +540,9 @@ Public Class frmCategory
         Dim hold As Cursor = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
         Try
-            ' Commits a title still being typed in the grid so that GetChanges includes it.
-            BindingContext(divDs, "CusCategory").EndCurrentEdit()
+            ' Commits a title still being typed in the grid so that GetChanges includes it. The
+            ' grid is bound to the table's DefaultView, so its binding is looked up by that view.
+            BindingContext(dgDivider.DataSource).EndCurrentEdit()
             Dim ldsChanges As DataSet
             ldsChanges = divDs.GetChanges()
             ' GetChanges returns Nothing when nothing changed. The message is then skipped, but
@@ -606,7 +608,7 @@ Public Class frmCategory
                 drow(1) = c
                 drow(2) = txtAddSection.Text.Trim
                 divDs.Tables(0).Rows.Add(drow)
-                BindingContext(divDs, "CusCategory").EndCurrentEdit()
+                BindingContext(dgDivider.DataSource).EndCurrentEdit()
 
                 Dim ldsChanges As DataSet
                 ldsChanges = divDs.GetChanges()
@@ -662,7 +664,7 @@ Public Class frmCategory
                 Next
                 '-------
 
-                BindingContext(divDs, "CusCategory").EndCurrentEdit()
+                BindingContext(dgDivider.DataSource).EndCurrentEdit()
                 Dim ldsChanges As DataSet
                 ldsChanges = divDs.GetChanges()
                 divDa.Update(ldsChanges.Tables(0))
@@ -707,7 +709,7 @@ Public Class frmCategory
     End Sub
     Private Sub txtBeforeSection_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBeforeSection.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtMoveSection.Text = "" Then Exit Sub
+            If txtMoveSection.Text = "" OrElse txtBeforeSection.Text = "" Then Exit Sub
             Dim hold As Cursor = Cursor.Current
             Cursor.Current = Cursors.WaitCursor
             Try
@@ -762,7 +764,7 @@ Public Class frmCategory
                 End If
 
 
-                BindingContext(divDs, "CusCategory").EndCurrentEdit()
+                BindingContext(dgDivider.DataSource).EndCurrentEdit()
                 Dim ldsChanges As DataSet
                 ldsChanges = divDs.GetChanges()
                 divDa.Update(ldsChanges.Tables(0))

@@ -35,7 +35,7 @@ Partial Public Class frmProof
         loadSection()
         ' Selecting the first section raises SelectedIndexChanged, which sets categoryID and fills
         ' the recipe list.
-        listSection.SelectedIndex = 0
+        If listSection.Items.Count > 0 Then listSection.SelectedIndex = 0
     End Sub
 
     Private Sub loadSection()
@@ -358,7 +358,7 @@ Partial Public Class frmProof
                                                 fileWriter.WriteLine(sMethod1(k).Trim)
                                             Next
                                         Else
-                                            fileWriter.WriteLine(sMethod(j).TrimEnd())
+                                            fileWriter.WriteLine(sMethod(j).TrimStart(ControlChars.Lf).TrimEnd())
                                         End If
                                     End If
                                 Next
@@ -394,6 +394,7 @@ Partial Public Class frmProof
                     fileWriter.WriteLine("")
                 End While
                 dtr.Close()
+                conn.Close()
                 fileWriter.WriteLine("")
                 s = "Total number of recipes: " & totalRecipe
                 fileWriter.WriteLine(s)
@@ -408,12 +409,12 @@ Partial Public Class frmProof
                 conn.Close()
             End If
         Catch
-            errHandle()
-            ' A file cut short by an error stays on disk, so the caller's File.Exists check still
-            ' passes.
+            ' A file cut short by an error is closed, and the error goes to the caller, which then
+            ' prints nothing.
             If Not fileWriter Is Nothing Then
                 fileWriter.Close()
             End If
+            Throw
         End Try
     End Sub
 
@@ -470,10 +471,11 @@ Partial Public Class frmProof
             topMargin = topMargin + fontHeight
             count = count + 1
         End While
+        printFont.Dispose()
 
-        ' A page that stops short of 51 lines means the file ran out. If the file ends exactly on
-        ' a full page, one more page is requested and it shows only the header.
-        If count < linesPerPage Then
+        ' A page that stops short of 51 lines means the file ran out, and so does a full page
+        ' that used up the file.
+        If count < linesPerPage OrElse srRecipe.Peek = -1 Then
             e.HasMorePages = False
         Else
             e.HasMorePages = True

@@ -152,7 +152,7 @@ Partial Public Class frmRecipe
         '
         Me.txtEditRecipe.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtEditRecipe.Location = New System.Drawing.Point(236, 424)
-        Me.txtEditRecipe.MaxLength = 1
+        Me.txtEditRecipe.MaxLength = 0
         Me.txtEditRecipe.Name = "txtEditRecipe"
         Me.txtEditRecipe.Size = New System.Drawing.Size(32, 21)
         Me.txtEditRecipe.TabIndex = 4

@@ -17,7 +17,7 @@ Partial Public Class frmRecipe
                       vbCrLf + "To edit a recipe, click on the title or enter the recipe number next to the 'Edit Recipe' button and press the Enter key."
         loadSection()
         ' Selecting the first section raises SelectedIndexChanged, which loads its recipes.
-        listSection.SelectedIndex = 0
+        If listSection.Items.Count > 0 Then listSection.SelectedIndex = 0
         CheckNotes()
 
     End Sub
@@ -212,10 +212,11 @@ Partial Public Class frmRecipe
 
     Private Sub txtDelRecipe_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDelRecipe.KeyDown
         If txtDelRecipe.Text <> "" AndAlso e.KeyCode = Keys.Enter Then
-            Dim RecipeNum As Integer = Integer.Parse(txtDelRecipe.Text)
-            ' Numbers are 1-based positions in the recipe list currently shown.
-            If RecipeNum <= 0 OrElse RecipeNum > listRecipe.Items.Count Then
-                MessageBox.Show(RecipeNum & " is a invalid number!")
+            Dim RecipeNum As Integer
+            ' Numbers are 1-based positions in the recipe list currently shown. A decimal passes
+            ' the IsNumeric check but is no position.
+            If Not Integer.TryParse(txtDelRecipe.Text, RecipeNum) OrElse RecipeNum <= 0 OrElse RecipeNum > listRecipe.Items.Count Then
+                MessageBox.Show(txtDelRecipe.Text & " is a invalid number!")
             Else
                 Dim sOld As Cursor = Cursor.Current
                 Cursor.Current = Cursors.WaitCursor
@@ -284,8 +285,15 @@ Partial Public Class frmRecipe
                 mSeq = Integer.Parse(txtMoveRecipe.Text) - 1
                 bSeq = Integer.Parse(txtBeforeRecipe.Text) - 1
 
+                ' The move number is checked again, since it may have been left without Enter.
+                If mSeq < 0 OrElse mSeq >= listRecipe.Items.Count Then
+                    MessageBox.Show(mSeq + 1 & " is a invalid number!")
+                    txtMoveRecipe.Text = ""
+                    txtMoveRecipe.Focus()
+                    Exit Sub
+                End If
                 If bSeq < 0 OrElse bSeq >= listRecipe.Items.Count Then
-                    MessageBox.Show(bSeq & " is a invalid number!")
+                    MessageBox.Show(bSeq + 1 & " is a invalid number!")
                     txtBeforeRecipe.Text = ""
                     txtBeforeRecipe.Focus()
                     Exit Sub
@@ -503,6 +511,8 @@ Partial Public Class frmRecipe
         Try
 
             buildTally()
+            ' With no section rows buildTally wrote no file, so there is nothing to print.
+            If Not File.Exists("tally.txt") Then Exit Try
             ' this code is calling on the printing statements
             Dim doc As System.Drawing.Printing.PrintDocument = New System.Drawing.Printing.PrintDocument
             AddHandler doc.PrintPage, AddressOf Me.Printtally
@@ -577,10 +587,15 @@ Partial Public Class frmRecipe
                 sw.Close()
                 sw = Nothing
             Else
+                rs.Close()
+                Conn.Close()
                 MessageBox.Show("No record fund!")
             End If
         Catch
-            errHandle()
+            ' The file cut short is closed, and the error goes to the caller, which then prints
+            ' nothing.
+            If Not sw Is Nothing Then sw.Close()
+            Throw
         End Try
     End Sub
 
@@ -612,10 +627,11 @@ Partial Public Class frmRecipe
             yPos = yPos + topMargin
             count = count + 1
         End While
+        printFont.Dispose()
 
-        ' A page that used all 51 lines asks for another page; a shorter one means the file has
-        ' ended.
-        If count < Limit Then
+        ' A page that used all 51 lines asks for another page while the file has lines left; a
+        ' shorter one means the file has ended.
+        If count < Limit OrElse srTally.Peek = -1 Then
             ' No More Pages
             e.HasMorePages = False
         Else

@@ -158,7 +158,11 @@ Partial Public Class frmRecipe
             End If
 
         Catch
-            Call errHandle()
+            ' The file cut short and the connection are closed, and the error goes to the caller,
+            ' which then prints nothing.
+            If Not sw Is Nothing Then sw.Close()
+            If Not dbConn Is Nothing Then dbConn.Close()
+            Throw
         End Try
 
     End Sub
@@ -218,10 +222,11 @@ Partial Public Class frmRecipe
             line = line + 1
 
         Loop
+        fntV.Dispose()
 
-        ' Reaching the limit means the file may still have lines, so another page is requested;
-        ' stopping short means the file ran out.
-        If line < topMargin Then
+        ' Reaching the limit with lines left in the file requests another page; stopping short
+        ' means the file ran out.
+        If line < topMargin OrElse srTitle.Peek = -1 Then
             e.HasMorePages = False
         Else
             e.HasMorePages = True

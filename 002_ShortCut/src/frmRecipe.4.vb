@@ -250,6 +250,10 @@ CursoExit:
                         dt.Dispose()
 
                     End If
+                    ' The parts are loaded again, so a part just added or changed is not sent a
+                    ' second time by the next save, as on the first recipe, where no other recipe
+                    ' is bound.
+                    LoadMultiPart(tbRecipe.Rows(rowID)("id"))
 
                     ' ... then multipart data gets saved to recipe table
                     tbRecipe.Rows(rowID)("Title") = txtTitle.Text.ToUpper
@@ -349,6 +353,7 @@ CursoExit:
                     dt.Dispose()
 
                 End If
+                LoadMultiPart(tbRecipe.Rows(rowID)("id"))
 
                 ' ... then multipart data gets saved to recipe table
                 tbRecipe.Rows(rowID)("Title") = txtTitle.Text.ToUpper

@@ -205,6 +205,7 @@ Partial Public Class frmRecipe
         Catch
             Call errHandle()
         End Try
+        Cursor.Current = oldCursor
     End Sub
 
     Private Sub SpeChar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button11.Click
@@ -308,6 +309,7 @@ Partial Public Class frmRecipe
         Dim n, i, k As Integer
         Dim intStage As Integer
         Dim strLine As String
+        Dim f As StreamReader = Nothing
         Try
             ' Index 0 to 3 allows at most four sections. A fifth raises an index error, which is
             ' caught by errHandle before anything is saved.
@@ -321,6 +323,7 @@ Partial Public Class frmRecipe
             ' The path is relative, so the file is looked for in the current working directory.
             If Not File.Exists("recpadtemp.txt") Then
                 MessageBox.Show("File not fund!")
+                Cursor.Current = oldCursor
                 Exit Sub
             End If
 
@@ -328,7 +331,7 @@ Partial Public Class frmRecipe
             ' multipart import.
             If multipart = True Then ckMultiPart.Checked = True
 
-            Dim f As StreamReader = File.OpenText("recpadtemp.txt")
+            f = File.OpenText("recpadtemp.txt")
             Do While f.Peek() <> -1
                 strLine = f.ReadLine()
                 ' Each line starts with a two-character tag, and its text is taken from index 4
@@ -462,6 +465,7 @@ Partial Public Class frmRecipe
 
         Catch
             Call errHandle()
+            If Not f Is Nothing Then f.Close()
         End Try
         Cursor.Current = oldCursor
     End Sub

@@ -44,10 +44,11 @@ Partial Public Class frmRecipe
             Brushes.Black, 100, LinePosition)
             LinePosition += LineHeight
         Next
+        LineFont.Dispose()
 
-        ' After a loop that runs to the end, VB leaves Count at MaxCount (51), so only an early
-        ' Exit For at end of file stops the job.
-        If Count < MaxCount Then
+        ' After a loop that runs to the end, VB leaves Count at MaxCount (51), so the job stops at
+        ' an early Exit For at end of file, or when a full page has used up the file.
+        If Count < MaxCount OrElse srRecipe.Peek = -1 Then
             e.HasMorePages = False
         Else
             e.HasMorePages = True
@@ -57,13 +58,13 @@ Partial Public Class frmRecipe
 #End Region
 #Region " build Report "
     Private Sub BuildRecipe()
+        Dim swRecipe As System.IO.StreamWriter = Nothing
 
         Try
             'build recipe file for printing
             'file written to build subfolder
-            Dim swRecipe As System.IO.StreamWriter
-            ' With no section selected SelectedIndex is -1, the lookup throws and errHandle runs
-            ' before the file is touched.
+            ' With no section selected SelectedIndex is -1, the lookup throws and the caller's
+            ' errHandle runs before the file is touched.
             Dim lItem As myList = listSection.Items(listSection.SelectedIndex)
             'write the file (no other function in this app writes a txt file )
             If IO.File.Exists("recipe.txt") Then
@@ -150,7 +151,7 @@ Partial Public Class frmRecipe
                             'read arrays
 
                         Else
-                            If tbMultipart.Rows(intA).Item("Subheading") <> "" Then
+                            If Not IsDBNull(tbMultipart.Rows(intA).Item("Subheading")) AndAlso tbMultipart.Rows(intA).Item("Subheading") <> "" Then
                                 .WriteLine(tbMultipart.Rows(intA).Item("Subheading"))
                             End If
                             .WriteLine("")
@@ -249,7 +250,8 @@ Partial Public Class frmRecipe
                                 .WriteLine(S(intF).Trim)
                             Next
                         Else
-                            .WriteLine(strLines(intE).TrimEnd())
+                            ' The line feed of a CrLf pair is dropped from the start of the piece.
+                            .WriteLine(strLines(intE).TrimStart(Chr(10)).TrimEnd())
                         End If
                     Next
                     .WriteLine("")
@@ -267,12 +269,14 @@ Partial Public Class frmRecipe
                 End If
                 .WriteLine("=================================================================")
                 .WriteLine("******  END OF REPORT *****")
-                ' The writer is closed only on this path; the print handlers need the finished
-                ' file.
+                ' The print handlers need the finished file.
                 .Close()
             End With
         Catch
-            errHandle()
+            ' The file cut short is closed, and the error goes to the caller, which then prints
+            ' nothing.
+            If Not swRecipe Is Nothing Then swRecipe.Close()
+            Throw
         End Try
     End Sub
 #End Region

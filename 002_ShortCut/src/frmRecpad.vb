@@ -21,13 +21,15 @@ Public Class frmRecpad
 
     Private Sub frmRecpad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadSection()
-        ' Selecting a section raises SelectedIndexChanged, which fills the title list.
-        lbSection.SelectedIndex = 0
+        ' Selecting a section raises SelectedIndexChanged, which fills the title list. With no file
+        ' or no section line the list stays empty and nothing is selected.
+        If lbSection.Items.Count > 0 Then lbSection.SelectedIndex = 0
     End Sub
 
     Private Sub LoadSection()
 
         Dim oldCursor As Cursor = Cursor.Current
+        Dim fname As StreamReader = Nothing
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -42,7 +44,7 @@ Public Class frmRecpad
 
             Dim finta As Object
             Dim finstr As String
-            Dim fname As StreamReader = File.OpenText("recpad.txt")
+            fname = File.OpenText("recpad.txt")
 
             finta = 0
 
@@ -64,6 +66,7 @@ Public Class frmRecpad
         Catch
 
             errHandle()
+            If Not fname Is Nothing Then fname.Close()
 
         End Try
 
@@ -78,13 +81,14 @@ Public Class frmRecpad
 
     Private Sub lbSection_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbSection.SelectedIndexChanged
         LoadTitle()
-        ' This in turn loads the first recipe's text.
-        lbTitle.SelectedIndex = 0
+        ' This in turn loads the first recipe's text. A section with no titles selects nothing.
+        If lbTitle.Items.Count > 0 Then lbTitle.SelectedIndex = 0
     End Sub
 
     Private Sub LoadTitle()
 
         Dim oldCursor As Cursor = Cursor.Current
+        Dim fname As StreamReader = Nothing
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -96,7 +100,6 @@ Public Class frmRecpad
             Dim finstr As String
 
             Dim itm As myList = lbSection.Items.Item(lbSection.SelectedIndex)
-            Dim fname As StreamReader
             ' Titles are read from the line after the section header up to the next ":1" line.
             Dim j As Integer = itm.ItemData + 1
 
@@ -131,6 +134,7 @@ Public Class frmRecpad
 
         Catch
             errHandle()
+            If Not fname Is Nothing Then fname.Close()
         End Try
 
         Cursor.Current = oldCursor
@@ -148,6 +152,7 @@ Public Class frmRecpad
         Cursor.Current = Cursors.WaitCursor
 
         Dim stPart, endPart As Integer
+        Dim fname As StreamReader = Nothing
 
         Try
 
@@ -166,7 +171,7 @@ Public Class frmRecpad
                 Exit Sub
             End If
 
-            Dim fname As StreamReader = File.OpenText("recpad.txt")
+            fname = File.OpenText("recpad.txt")
 
             finta = 0
 
@@ -206,6 +211,7 @@ Public Class frmRecpad
         Catch
 
             errHandle()
+            If Not fname Is Nothing Then fname.Close()
 
         End Try
 

@@ -133,6 +133,8 @@ Public Class frmStart
             Else
                 System.Windows.Forms.MessageBox.Show("You must set up your section titles before entering recipes!")
             End If
+            dbReader.Close()
+            cnDB.Close()
             Cursor.Current = mycursor
         Catch
             Call errHandle()
@@ -190,6 +192,8 @@ Public Class frmStart
                         ' buildSum must run before printing, because Preparetally opens the
                         ' summary.txt it writes.
                         Call buildSum(tolRecipe)
+                        ' With no section rows no summary was written, so none is offered.
+                        If Not System.IO.File.Exists("summary.txt") Then Exit Try
                         ' MessageBox.Show returns a DialogResult, and the value 1 tested below is
                         ' DialogResult.OK.
                         Dim result As Integer = System.Windows.Forms.MessageBox.Show(tolRecipe & " recipes were copied to the diskette." + ControlChars.CrLf _
@@ -238,13 +242,13 @@ Public Class frmStart
     ''' CusCategory has no rows, no summary file is written, because the old one was deleted above.
     ''' </summary>
     Private Sub buildSum(ByRef total As Integer)
+        Dim cnDB As OleDb.OleDbConnection = Nothing
+        Dim dbReader As OleDb.OleDbDataReader = Nothing
+        Dim srSummary As IO.StreamWriter = Nothing
         Try
             Dim sqlSelect As String
             Dim sqlComm As OleDb.OleDbCommand
-            Dim cnDB As OleDb.OleDbConnection
-            Dim dbReader As OleDb.OleDbDataReader
             Dim strAll, strCat As String
-            Dim srSummary As IO.StreamWriter
 
             If System.IO.File.Exists("summary.txt") Then
                 System.IO.File.Delete("summary.txt")
@@ -307,8 +311,7 @@ Public Class frmStart
                 dbStaff.Close()
                 cnStaff.Close()
                 ' This needs OPPINQ row 1 with a non-null Typist and ProofReader. Otherwise the
-                ' array is Nothing, GetUpperBound throws, and the summary ends in errHandle partly
-                ' written.
+                ' array is Nothing, GetUpperBound throws, and the summary stops partly written.
                 For i = 0 To typist.GetUpperBound(0)
                     strAll = typist(i).Trim + ", Typist"
                     srSummary.WriteLine(strAll)
@@ -368,11 +371,18 @@ Public Class frmStart
                 srSummary.Close()
                 srSummary = Nothing
             Else
+                dbReader.Close()
+                cnDB.Close()
                 System.Windows.Forms.MessageBox.Show("No record fund!")
             End If
 
         Catch
-            Call errHandle()
+            ' The file cut short, the reader and the connection are closed, and the error goes to
+            ' the caller, which then offers no summary to print.
+            If Not srSummary Is Nothing Then srSummary.Close()
+            If Not dbReader Is Nothing Then dbReader.Close()
+            If Not cnDB Is Nothing Then cnDB.Close()
+            Throw
         End Try
 
     End Sub
@@ -415,10 +425,11 @@ Public Class frmStart
             yPos = yPos + lineHeight
             lineIndex = lineIndex + 1
         End While
+        printFont.Dispose()
 
-        ' If the lineIndex reach the line count exit,
+        ' If the lineIndex reach the line count and lines are left, ask for another page,
         ' else indicate that no more pages are required.
-        If lineIndex < lineCount Then
+        If lineIndex < lineCount OrElse srSummary.Peek = -1 Then
             e.HasMorePages = False
         Else
             e.HasMorePages = True
