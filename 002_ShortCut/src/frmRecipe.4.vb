@@ -250,9 +250,8 @@ CursoExit:
                         dt.Dispose()
 
                     End If
-                    ' The parts are loaded again, so a part just added or changed is not sent a
-                    ' second time by the next save, as on the first recipe, where no other recipe
-                    ' is bound.
+                    ' The parts are loaded again, so the next save does not send the part just
+                    ' saved a second time. On the first recipe no other recipe is bound after this.
                     LoadMultiPart(tbRecipe.Rows(rowID)("id"))
 
                     ' ... then multipart data gets saved to recipe table
