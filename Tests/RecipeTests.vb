@@ -110,7 +110,7 @@ Public Class RecipeTests
             PressEnter(screen, "txtEditRecipe_KeyDown")
             Assert.Equal("TWO", screen.txtTitle.Text)
             screen.txtIngredients.Text = "b and more"
-            Click(screen, "btnNexRecipe_Click")
+            Click(screen, "btnNextRecipe_Click")
             Assert.Equal("THREE", screen.txtTitle.Text)
             Click(screen, "btnPreRecipe_Click")
             Click(screen, "btnPreRecipe_Click")

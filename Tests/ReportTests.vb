@@ -67,7 +67,7 @@ Public Class ReportTests
             screen.txtEditRecipe.Text = "1"
             PressEnter(screen, "txtEditRecipe_KeyDown")
             screen.txtSubtitle.Text = "Hearty"
-            ReportOnly(Sub() Click(screen, "btnPrintreicpe_Click"))
+            ReportOnly(Sub() Click(screen, "btnPrintRecipe_Click"))
         End Using
         Dim recipe As String() = Report("recipe.txt")
         Assert.Equal("Section: A - Soups", recipe(5))
@@ -89,7 +89,7 @@ Public Class ReportTests
             screen.Show()
             screen.txtEditRecipe.Text = "1"
             PressEnter(screen, "txtEditRecipe_KeyDown")
-            Assert.Equal(2, ReportOnly(Sub() Click(screen, "btnPrintreicpe_Click")).Count)
+            Assert.Equal(2, ReportOnly(Sub() Click(screen, "btnPrintRecipe_Click")).Count)
         End Using
         Dim recipe As String() = Report("recipe.txt")
         Assert.Equal({"Cake", "", "2 c. flour", "", "Bake.", "", "", "1 c. cream", "", "Whip."}, recipe.Skip(10).Take(10))
@@ -116,7 +116,7 @@ Public Class ReportTests
             Dim wrapped As String() = section.SkipWhile(Function(l) l <> "1 c. sugar").Skip(1).Take(2).ToArray()
             Assert.Equal(longLine, String.Join(" ", wrapped))
 
-            ReportOnly(Sub() Click(proof, "brnPrintAll_Click"))
+            ReportOnly(Sub() Click(proof, "btnPrintAll_Click"))
             Dim all As String() = Report("recipe.txt")
             Assert.Equal({"Section: A - Soups", "Section: B - Breads", "Section: C - Desserts"}, all.Where(Function(l) l.StartsWith("Section: ")))
             Assert.Contains("Total number of recipes: 4", all)
@@ -130,7 +130,7 @@ Public Class ReportTests
             File.WriteAllLines("summary.txt", Enumerable.Range(1, lines).Select(Function(n) "line " & n))
             File.Copy("summary.txt", "recipe.txt", True)
             Using start As New frmStart(), screen As New frmRecipe()
-                Assert.Equal((lines + 50) \ 51, PagesPrinted(start, "Preparetally", "Printtally", "Finishedtally"))
+                Assert.Equal((lines + 50) \ 51, PagesPrinted(start, "PrepareSummary", "PrintSummary", "FinishedSummary"))
                 Assert.Equal((lines + 50) \ 51, PagesPrinted(screen, "PrepareRecipe", "PrintRecipe", "FinishedRecipe"))
             End Using
         Next

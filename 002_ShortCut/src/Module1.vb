@@ -151,7 +151,7 @@ Friend Module Module1
                                 cmd2.Parameters.Add(New OleDb.OleDbParameter("@RecipeID", RecipesReader(0)))
                                 Dim DetailReader As OleDb.OleDbDataReader
                                 Dim idArr() As Integer
-                                Dim headArr(), ingArr() As String
+                                Dim ingArr(), headArr() As String
                                 conn2.Open()
                                 DetailReader = cmd2.ExecuteReader
                                 Dim iCount As Integer
@@ -159,18 +159,15 @@ Friend Module Module1
                                     iCount = 0
                                     While DetailReader.Read
                                         ReDim Preserve idArr(iCount)
-                                        ReDim Preserve ingArr(iCount)
                                         ReDim Preserve headArr(iCount)
-                                        ' Column 1 is Subheading and goes into ingArr, and column
-                                        ' 2 goes into headArr. RemoveDul takes them in this same
-                                        ' order, so its subheading parameter does receive
-                                        ' Subheading. A NULL column reads as blank.
+                                        ReDim Preserve ingArr(iCount)
+                                        ' A NULL column reads as blank.
                                         idArr(iCount) = DetailReader(0)
-                                        ingArr(iCount) = IIf(DetailReader.IsDBNull(1), "", DetailReader(1))
-                                        headArr(iCount) = IIf(DetailReader.IsDBNull(2), "", DetailReader(2))
+                                        headArr(iCount) = IIf(DetailReader.IsDBNull(1), "", DetailReader(1))
+                                        ingArr(iCount) = IIf(DetailReader.IsDBNull(2), "", DetailReader(2))
                                         iCount = iCount + 1
                                     End While
-                                    RemoveDul(idArr, ingArr, headArr)
+                                    RemoveDul(idArr, headArr, ingArr)
                                 End If
                                 DetailReader.Close()
                                 conn2.Close()

@@ -77,15 +77,15 @@ Public Class frmCategory
             Dim cn As New OleDbConnection(strConn)
             Dim sql As String = "SELECT TOP 1 id FROM CusRecipes"
             Dim cmd As New OleDbCommand(sql, cn)
-            Dim cnt As Integer
+            Dim firstID As Integer
             cn.Open()
-            ' cnt holds the id of whichever row comes first, not a count. With no rows
+            ' firstID holds the id of whichever row comes first. With no rows
             ' ExecuteScalar returns Nothing, which IsDBNull does not catch but CInt turns into 0.
             ' A recipe is taken to exist when that id is above zero.
-            cnt = CInt(IIf(IsDBNull(cmd.ExecuteScalar), 0, cmd.ExecuteScalar))
+            firstID = CInt(IIf(IsDBNull(cmd.ExecuteScalar), 0, cmd.ExecuteScalar))
             cn.Close()
 
-            If cnt > 0 Then
+            If firstID > 0 Then
                 hasRecipe = True
             Else
                 hasRecipe = False

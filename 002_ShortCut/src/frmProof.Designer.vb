@@ -22,7 +22,7 @@ Partial Public Class frmProof
     Friend WithEvents listSection As System.Windows.Forms.ListBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents brnPrintAll As System.Windows.Forms.Button
+    Friend WithEvents btnPrintAll As System.Windows.Forms.Button
     Friend WithEvents btnExit As System.Windows.Forms.Button
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmProof))
@@ -31,7 +31,7 @@ Partial Public Class frmProof
         Me.listSection = New System.Windows.Forms.ListBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label6 = New System.Windows.Forms.Label
-        Me.brnPrintAll = New System.Windows.Forms.Button
+        Me.btnPrintAll = New System.Windows.Forms.Button
         Me.btnExit = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
@@ -82,15 +82,15 @@ Partial Public Class frmProof
         Me.Label6.Text = "Sections"
         Me.Label6.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
-        'brnPrintAll
+        'btnPrintAll
         '
-        Me.brnPrintAll.BackColor = System.Drawing.SystemColors.Control
-        Me.brnPrintAll.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.brnPrintAll.Location = New System.Drawing.Point(120, 444)
-        Me.brnPrintAll.Name = "brnPrintAll"
-        Me.brnPrintAll.Size = New System.Drawing.Size(484, 24)
-        Me.brnPrintAll.TabIndex = 16
-        Me.brnPrintAll.Text = "Print &All Sections"
+        Me.btnPrintAll.BackColor = System.Drawing.SystemColors.Control
+        Me.btnPrintAll.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnPrintAll.Location = New System.Drawing.Point(120, 444)
+        Me.btnPrintAll.Name = "btnPrintAll"
+        Me.btnPrintAll.Size = New System.Drawing.Size(484, 24)
+        Me.btnPrintAll.TabIndex = 16
+        Me.btnPrintAll.Text = "Print &All Sections"
         '
         'btnExit
         '
@@ -112,7 +112,7 @@ Partial Public Class frmProof
         Me.BackColor = System.Drawing.Color.MediumTurquoise
         Me.ClientSize = New System.Drawing.Size(736, 517)
         Me.Controls.Add(Me.btnExit)
-        Me.Controls.Add(Me.brnPrintAll)
+        Me.Controls.Add(Me.btnPrintAll)
         Me.Controls.Add(Me.btnPrintSection)
         Me.Controls.Add(Me.listRecipe)
         Me.Controls.Add(Me.listSection)

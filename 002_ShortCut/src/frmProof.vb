@@ -436,7 +436,7 @@ Partial Public Class frmProof
         ' file.
         Dim linesPerPage As Integer = 51
         Dim count As Integer = 0
-        Dim topMargin As Integer = 60
+        Dim yPos As Integer = 60
         Dim printFont As New Font("Arial", 12, FontStyle.Regular)
         ' Line spacing is the font height rounded to whole units, added once for each line drawn.
         Dim fontHeight As Integer = CType(printFont.GetHeight(e.Graphics), Integer)
@@ -444,31 +444,31 @@ Partial Public Class frmProof
         ' The print buttons reset pageNum to 0 before each job so numbering starts at 1.
         pageNum = pageNum + 1
         s = "RECIPE PROOF REPORT"
-        e.Graphics.DrawString(s, printFont, Brushes.Black, 100, topMargin)
-        topMargin = topMargin + fontHeight
+        e.Graphics.DrawString(s, printFont, Brushes.Black, 100, yPos)
+        yPos = yPos + fontHeight
         count = count + 1
         s = "Page: " & pageNum
-        e.Graphics.DrawString(s, printFont, Brushes.Black, 100, topMargin)
-        topMargin = topMargin + fontHeight
+        e.Graphics.DrawString(s, printFont, Brushes.Black, 100, yPos)
+        yPos = yPos + fontHeight
         count = count + 1
         s = Date.Now.ToString
-        e.Graphics.DrawString(s, printFont, Brushes.Black, 100, topMargin)
-        topMargin = topMargin + fontHeight
+        e.Graphics.DrawString(s, printFont, Brushes.Black, 100, yPos)
+        yPos = yPos + fontHeight
         count = count + 1
         s = "============================================================"
-        e.Graphics.DrawString(s, printFont, Brushes.Black, 100, topMargin)
-        topMargin = topMargin + fontHeight
+        e.Graphics.DrawString(s, printFont, Brushes.Black, 100, yPos)
+        yPos = yPos + fontHeight
         count = count + 1
         s = ""
-        e.Graphics.DrawString(s, printFont, Brushes.Black, 100, topMargin)
-        topMargin = topMargin + fontHeight
+        e.Graphics.DrawString(s, printFont, Brushes.Black, 100, yPos)
+        yPos = yPos + fontHeight
         count = count + 1
 
         While count < linesPerPage
             If srRecipe.Peek = -1 Then Exit While
             s = srRecipe.ReadLine
-            e.Graphics.DrawString(s, printFont, Brushes.Black, 100, topMargin)
-            topMargin = topMargin + fontHeight
+            e.Graphics.DrawString(s, printFont, Brushes.Black, 100, yPos)
+            yPos = yPos + fontHeight
             count = count + 1
         End While
         printFont.Dispose()
@@ -503,7 +503,7 @@ Partial Public Class frmProof
     End Sub
 
     'print all
-    Private Sub brnPrintAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles brnPrintAll.Click
+    Private Sub btnPrintAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintAll.Click
         Dim msg As Integer
         msg = MessageBox.Show(CStr("A report will now be printed showing all recipe within each section." & Chr(13) & Chr(10) & "Click 'OK' to continue, click 'Cancel' to cancel the print request."), "Report Printing", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
         ' 1 is the value of DialogResult.OK; Cancel skips the whole print.

@@ -70,10 +70,10 @@ Partial Class frmRecipe
     Friend WithEvents SpellChecker1 As NetSpell.SpellChecker.Spelling
     Friend WithEvents btnSpellChecking As System.Windows.Forms.Button
     Friend WithEvents btnAbbrev As System.Windows.Forms.Button
-    Friend WithEvents btnPrintreicpe As System.Windows.Forms.Button
+    Friend WithEvents btnPrintRecipe As System.Windows.Forms.Button
     Friend WithEvents btnPreRecipe As System.Windows.Forms.Button
     Friend WithEvents WordDictionary As NetSpell.SpellChecker.Dictionary.WordDictionary
-    Friend WithEvents btnNexRecipe As System.Windows.Forms.Button
+    Friend WithEvents btnNextRecipe As System.Windows.Forms.Button
     Friend WithEvents txtSubheading As System.Windows.Forms.TextBox
     Friend WithEvents Button9 As System.Windows.Forms.Button
     Friend WithEvents txtNotes As System.Windows.Forms.TextBox

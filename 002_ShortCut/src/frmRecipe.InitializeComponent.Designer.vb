@@ -41,9 +41,9 @@ Partial Public Class frmRecipe
         Me.Label9 = New System.Windows.Forms.Label()
         Me.txtNotes = New System.Windows.Forms.TextBox()
         Me.Button9 = New System.Windows.Forms.Button()
-        Me.btnNexRecipe = New System.Windows.Forms.Button()
+        Me.btnNextRecipe = New System.Windows.Forms.Button()
         Me.btnPreRecipe = New System.Windows.Forms.Button()
-        Me.btnPrintreicpe = New System.Windows.Forms.Button()
+        Me.btnPrintRecipe = New System.Windows.Forms.Button()
         Me.btnAbbrev = New System.Windows.Forms.Button()
         Me.btnSpellChecking = New System.Windows.Forms.Button()
         Me.plMultipart = New System.Windows.Forms.Panel()
@@ -340,7 +340,7 @@ Partial Public Class frmRecipe
         '
         'Panel3
         '
-        Me.Panel3.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblCategory, Me.Button11, Me.btnRecpad, Me.plNotes, Me.Button9, Me.btnNexRecipe, Me.btnPreRecipe, Me.btnPrintreicpe, Me.btnAbbrev, Me.btnSpellChecking, Me.plMultipart, Me.txtSubmitter, Me.txtMethod, Me.txtIngredients, Me.Label8, Me.Label7, Me.Label5, Me.pbSymbol, Me.Button8, Me.txtSubtitle, Me.lblRecipeNum, Me.txtTitle, Me.Label4, Me.Label3, Me.ckMultiPart})
+        Me.Panel3.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblCategory, Me.Button11, Me.btnRecpad, Me.plNotes, Me.Button9, Me.btnNextRecipe, Me.btnPreRecipe, Me.btnPrintRecipe, Me.btnAbbrev, Me.btnSpellChecking, Me.plMultipart, Me.txtSubmitter, Me.txtMethod, Me.txtIngredients, Me.Label8, Me.Label7, Me.Label5, Me.pbSymbol, Me.Button8, Me.txtSubtitle, Me.lblRecipeNum, Me.txtTitle, Me.Label4, Me.Label3, Me.ckMultiPart})
         Me.Panel3.Location = New System.Drawing.Point(4, 4)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(728, 500)
@@ -426,18 +426,18 @@ Partial Public Class frmRecipe
         Me.Button9.Text = "E&XIT"
         Me.Button9.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'btnNexRecipe
+        'btnNextRecipe
         '
-        Me.btnNexRecipe.BackColor = System.Drawing.SystemColors.Control
-        Me.btnNexRecipe.Image = CType(resources.GetObject("btnNexRecipe.Image"), System.Drawing.Image)
-        Me.btnNexRecipe.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.btnNexRecipe.Location = New System.Drawing.Point(560, 332)
-        Me.btnNexRecipe.Name = "btnNexRecipe"
-        Me.btnNexRecipe.Size = New System.Drawing.Size(128, 32)
-        Me.btnNexRecipe.TabIndex = 23
-        Me.btnNexRecipe.TabStop = False
-        Me.btnNexRecipe.Text = "N&ext Recipe"
-        Me.btnNexRecipe.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnNextRecipe.BackColor = System.Drawing.SystemColors.Control
+        Me.btnNextRecipe.Image = CType(resources.GetObject("btnNextRecipe.Image"), System.Drawing.Image)
+        Me.btnNextRecipe.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnNextRecipe.Location = New System.Drawing.Point(560, 332)
+        Me.btnNextRecipe.Name = "btnNextRecipe"
+        Me.btnNextRecipe.Size = New System.Drawing.Size(128, 32)
+        Me.btnNextRecipe.TabIndex = 23
+        Me.btnNextRecipe.TabStop = False
+        Me.btnNextRecipe.Text = "N&ext Recipe"
+        Me.btnNextRecipe.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'btnPreRecipe
         '
@@ -452,18 +452,18 @@ Partial Public Class frmRecipe
         Me.btnPreRecipe.Text = "P&rev Recipe"
         Me.btnPreRecipe.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'btnPrintreicpe
+        'btnPrintRecipe
         '
-        Me.btnPrintreicpe.BackColor = System.Drawing.SystemColors.Control
-        Me.btnPrintreicpe.Image = CType(resources.GetObject("btnPrintreicpe.Image"), System.Drawing.Image)
-        Me.btnPrintreicpe.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.btnPrintreicpe.Location = New System.Drawing.Point(560, 252)
-        Me.btnPrintreicpe.Name = "btnPrintreicpe"
-        Me.btnPrintreicpe.Size = New System.Drawing.Size(128, 32)
-        Me.btnPrintreicpe.TabIndex = 21
-        Me.btnPrintreicpe.TabStop = False
-        Me.btnPrintreicpe.Text = "&Print Recipe"
-        Me.btnPrintreicpe.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnPrintRecipe.BackColor = System.Drawing.SystemColors.Control
+        Me.btnPrintRecipe.Image = CType(resources.GetObject("btnPrintRecipe.Image"), System.Drawing.Image)
+        Me.btnPrintRecipe.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnPrintRecipe.Location = New System.Drawing.Point(560, 252)
+        Me.btnPrintRecipe.Name = "btnPrintRecipe"
+        Me.btnPrintRecipe.Size = New System.Drawing.Size(128, 32)
+        Me.btnPrintRecipe.TabIndex = 21
+        Me.btnPrintRecipe.TabStop = False
+        Me.btnPrintRecipe.Text = "&Print Recipe"
+        Me.btnPrintRecipe.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'btnAbbrev
         '

@@ -405,7 +405,7 @@ CursoExit:
 
     End Sub
 
-    Private Sub btnNexRecipe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNexRecipe.Click
+    Private Sub btnNextRecipe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNextRecipe.Click
         ' Click event to view next recipe in category
 
         Dim curs As Cursor = Cursor.Current
@@ -659,7 +659,7 @@ CursoExit:
     ''' PageUp and PageDown run the same save-and-step logic as the two buttons, including the title
     ''' check.
     ''' </summary>
-    Private Sub frmRecipe_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmRecipe_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' keydne events to enable functions to be perform by keyboard
         ' PgUp = go to previous recipe, PgDn = go to next recipe
 

@@ -567,7 +567,7 @@ Partial Public Class frmRecipe
         End If
     End Sub
 
-    Private Sub btnPrintreicpe_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrintreicpe.Click
+    Private Sub btnPrintRecipe_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrintRecipe.Click
         Dim dgResult As Integer = MessageBox.Show("A recipe will now be printed." & vbCrLf & _
                 "Click 'OK' to continue, click 'Cancel' to cancel the print request.", "Recipe Printing", _
                 MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)

@@ -145,7 +145,7 @@ Partial Public Class frmRecipe
 
     End Sub
 
-    Private Sub frmRecipe_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles listSection.KeyDown
+    Private Sub listSection_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles listSection.KeyDown
         Dim sOld As Cursor
         ' Key codes 65.. are the letters A..Z, so pressing "C" (67) selects index 2. Letters past
         ' the last section and Alt combinations are ignored.
@@ -182,7 +182,7 @@ Partial Public Class frmRecipe
         txtToSection.Focus()
     End Sub
 
-    Private Sub pbExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
+    Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
         Dim sOld As Cursor = Cursor.Current
         Try
             Cursor.Current = Cursors.WaitCursor
@@ -618,13 +618,13 @@ Partial Public Class frmRecipe
         Dim Str As String
         Dim printFont As Font = New Font("Arial", 12, FontStyle.Regular)
         ' This is the height of one line in the print font and serves as the step between lines.
-        Dim topMargin As Integer = CInt(printFont.GetHeight(e.Graphics))
+        Dim lineHeight As Integer = CInt(printFont.GetHeight(e.Graphics))
 
         While count < Limit
             If srTally.Peek = -1 Then Exit While
             Str = srTally.ReadLine
             e.Graphics.DrawString(Str, printFont, Brushes.Black, 100, yPos)
-            yPos = yPos + topMargin
+            yPos = yPos + lineHeight
             count = count + 1
         End While
         printFont.Dispose()

@@ -171,10 +171,10 @@ Partial Public Class frmRecipe
         Dim line As Integer
         Dim yPos As Integer
         Dim strPrint As String
-        Dim topMargin As Integer
+        Dim linesPerPage As Integer
         Dim yDist As Integer
 
-        topMargin = 51
+        linesPerPage = 51
         line = 0
         yPos = 60
         Dim fntV As New Font("Arial", 12, FontStyle.Regular)
@@ -207,9 +207,9 @@ Partial Public Class frmRecipe
         yPos = yPos + yDist
         line = line + 1
 
-        ' topMargin is a line limit, not a distance: the 5 header lines count toward it, so each
-        ' page holds up to 51 - 5 = 46 report lines.
-        Do While line < topMargin
+        ' The 5 header lines count toward linesPerPage, so each page holds up to 51 - 5 = 46 report
+        ' lines.
+        Do While line < linesPerPage
             If srTitle.Peek = -1 Then
                 Exit Do
             Else
@@ -226,7 +226,7 @@ Partial Public Class frmRecipe
 
         ' Reaching the limit with lines left in the file requests another page; stopping short
         ' means the file ran out.
-        If line < topMargin OrElse srTitle.Peek = -1 Then
+        If line < linesPerPage OrElse srTitle.Peek = -1 Then
             e.HasMorePages = False
         Else
             e.HasMorePages = True

@@ -14,11 +14,10 @@ Public Class frmStart
 
     End Sub
 
-    ''' <summary>
-    ''' srSummary here is the reader shared by Preparetally, Printtally and Finishedtally. buildSum
-    ''' declares its own local writer of the same name, which hides this field.
-    ''' </summary>
     Private pageNum As Integer
+    ''' <summary>
+    ''' srSummary here is the reader shared by PrepareSummary, PrintSummary and FinishedSummary.
+    ''' </summary>
     Private srSummary, srRecipe As IO.StreamReader
     ''' <summary>
     ''' buildSum fills this through its ByRef parameter before the submit message shows the count.
@@ -189,7 +188,7 @@ Public Class frmStart
                         System.Windows.Forms.MessageBox.Show("A file named Deliver.bch has been copied to C:\Temp. Please copy this to a CD and send to Rennovio")
                     End Try
                     Try
-                        ' buildSum must run before printing, because Preparetally opens the
+                        ' buildSum must run before printing, because PrepareSummary opens the
                         ' summary.txt it writes.
                         Call buildSum(tolRecipe)
                         ' With no section rows no summary was written, so none is offered.
@@ -213,9 +212,9 @@ Public Class frmStart
                             ' BeginPrint opens summary.txt, PrintPage draws from it page by page,
                             ' and EndPrint closes it. The same reader carries its position across
                             ' pages.
-                            AddHandler doc.PrintPage, AddressOf Me.Printtally
-                            AddHandler doc.BeginPrint, AddressOf Me.Preparetally
-                            AddHandler doc.EndPrint, AddressOf Me.Finishedtally
+                            AddHandler doc.PrintPage, AddressOf Me.PrintSummary
+                            AddHandler doc.BeginPrint, AddressOf Me.PrepareSummary
+                            AddHandler doc.EndPrint, AddressOf Me.FinishedSummary
                             pdig = New System.Windows.Forms.PrintDialog()
                             pdig.Document = doc
                             ev = pdig.ShowDialog()
@@ -244,7 +243,7 @@ Public Class frmStart
     Private Sub buildSum(ByRef total As Integer)
         Dim cnDB As OleDb.OleDbConnection = Nothing
         Dim dbReader As OleDb.OleDbDataReader = Nothing
-        Dim srSummary As IO.StreamWriter = Nothing
+        Dim swSummary As IO.StreamWriter = Nothing
         Try
             Dim sqlSelect As String
             Dim sqlComm As OleDb.OleDbCommand
@@ -274,22 +273,22 @@ Public Class frmStart
             cnDB.Open()
             dbReader = sqlComm.ExecuteReader()
             If dbReader.HasRows Then
-                srSummary = System.IO.File.CreateText("summary.txt")
-                srSummary.WriteLine("")
-                srSummary.WriteLine("DELIVER  REPORT")
-                srSummary.WriteLine("")
-                srSummary.WriteLine(Date.Now.ToString)
-                srSummary.WriteLine("")
-                srSummary.WriteLine("=================================================================")
-                srSummary.WriteLine("Include this page on top of your proof copy.")
-                srSummary.WriteLine("")
-                srSummary.WriteLine("Total Number of Recipes: " & total)
-                srSummary.WriteLine("=================================================================")
-                srSummary.WriteLine("")
-                srSummary.WriteLine("")
-                srSummary.WriteLine("-----------------------------------------------------------------")
-                srSummary.WriteLine("These recipes have been typed and proofed by:")
-                srSummary.WriteLine("")
+                swSummary = System.IO.File.CreateText("summary.txt")
+                swSummary.WriteLine("")
+                swSummary.WriteLine("DELIVER  REPORT")
+                swSummary.WriteLine("")
+                swSummary.WriteLine(Date.Now.ToString)
+                swSummary.WriteLine("")
+                swSummary.WriteLine("=================================================================")
+                swSummary.WriteLine("Include this page on top of your proof copy.")
+                swSummary.WriteLine("")
+                swSummary.WriteLine("Total Number of Recipes: " & total)
+                swSummary.WriteLine("=================================================================")
+                swSummary.WriteLine("")
+                swSummary.WriteLine("")
+                swSummary.WriteLine("-----------------------------------------------------------------")
+                swSummary.WriteLine("These recipes have been typed and proofed by:")
+                swSummary.WriteLine("")
                 Dim cnStaff As OleDb.OleDbConnection = New OleDb.OleDbConnection(strConn)
                 sqlSelect = "SELECT Typist,ProofReader FROM OPPINQ WHERE id=1"
                 sqlComm = New OleDb.OleDbCommand(sqlSelect, cnStaff)
@@ -314,15 +313,15 @@ Public Class frmStart
                 ' array is Nothing, GetUpperBound throws, and the summary stops partly written.
                 For i = 0 To typist.GetUpperBound(0)
                     strAll = typist(i).Trim + ", Typist"
-                    srSummary.WriteLine(strAll)
+                    swSummary.WriteLine(strAll)
                 Next
                 For i = 0 To proofreader.GetUpperBound(0)
                     strAll = proofreader(i).Trim + ", Proofreader"
-                    srSummary.WriteLine(strAll)
+                    swSummary.WriteLine(strAll)
                 Next
-                srSummary.WriteLine("")
-                srSummary.WriteLine("-----------------------------------------------------------------")
-                srSummary.WriteLine("")
+                swSummary.WriteLine("")
+                swSummary.WriteLine("-----------------------------------------------------------------")
+                swSummary.WriteLine("")
                 strCat = ""
                 ' Divider codes map to label text, and any other code prints UNKNOWN.
                 Select Case category
@@ -345,31 +344,31 @@ Public Class frmStart
                 cnStaff.Open()
                 catCount = IIf(IsDBNull(sqlComm.ExecuteScalar()), 0, sqlComm.ExecuteScalar())
                 cnStaff.Close()
-                srSummary.WriteLine("================================================================")
-                srSummary.WriteLine("Dividers: " & catCount & " " + strCat)
-                srSummary.WriteLine("================================================================")
-                srSummary.WriteLine("                                                       Number of")
-                srSummary.WriteLine("Section                                                 Recipes")
-                srSummary.WriteLine("-----------------------------------------------------------------")
-                srSummary.WriteLine("")
+                swSummary.WriteLine("================================================================")
+                swSummary.WriteLine("Dividers: " & catCount & " " + strCat)
+                swSummary.WriteLine("================================================================")
+                swSummary.WriteLine("                                                       Number of")
+                swSummary.WriteLine("Section                                                 Recipes")
+                swSummary.WriteLine("-----------------------------------------------------------------")
+                swSummary.WriteLine("")
                 While dbReader.Read()
                     ' The label is padded to 50 characters and the count is left-padded to 10, so
                     ' each line is 60 characters with the count at the right edge. For example, "1
                     ' - Soups" gets 41 trailing spaces and a count of 12 gets 8 leading spaces.
                     strAll = CStr(dbReader(0) & " - " & dbReader(1)).PadRight(50) + CStr(dbReader(2)).PadLeft(10)
-                    srSummary.WriteLine(strAll)
+                    swSummary.WriteLine(strAll)
                 End While
                 dbReader.Close()
                 dbReader = Nothing
                 cnDB.Close()
                 cnDB = Nothing
-                srSummary.WriteLine("")
-                srSummary.WriteLine("-----------------------------------------------------------------")
-                srSummary.WriteLine("")
-                srSummary.WriteLine("")
-                srSummary.WriteLine("******  END OF REPORT *****")
-                srSummary.Close()
-                srSummary = Nothing
+                swSummary.WriteLine("")
+                swSummary.WriteLine("-----------------------------------------------------------------")
+                swSummary.WriteLine("")
+                swSummary.WriteLine("")
+                swSummary.WriteLine("******  END OF REPORT *****")
+                swSummary.Close()
+                swSummary = Nothing
             Else
                 dbReader.Close()
                 cnDB.Close()
@@ -379,7 +378,7 @@ Public Class frmStart
         Catch
             ' The file cut short, the reader and the connection are closed, and the error goes to
             ' the caller, which then offers no summary to print.
-            If Not srSummary Is Nothing Then srSummary.Close()
+            If Not swSummary Is Nothing Then swSummary.Close()
             If Not dbReader Is Nothing Then dbReader.Close()
             If Not cnDB Is Nothing Then cnDB.Close()
             Throw
@@ -387,13 +386,13 @@ Public Class frmStart
 
     End Sub
 
-    Private Sub Preparetally(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub PrepareSummary(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
         ' Opened once per print job, not per page, so later pages continue from the last line
         ' read.
         srSummary = IO.File.OpenText("summary.txt")
     End Sub
 
-    Private Sub Finishedtally(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub FinishedSummary(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
         srSummary.Close()
     End Sub
 
@@ -401,7 +400,7 @@ Public Class frmStart
     ''' Draws at most 51 lines per page, starting at y = 60 and x = 100, with each line one font
     ''' height below the last. More pages are requested only when all 51 lines were drawn.
     ''' </summary>
-    Private Sub Printtally(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintSummary(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
 
         ' Print as many lines as will fit on the page.
         Dim lineCount As Integer = 51
