@@ -30,7 +30,6 @@ Partial Public Class Form1
         Dim sFile As String
         Dim sValue As String = ""
         Dim lVal As Long = 0
-        Dim sNum As String
         Dim wArea As System.Drawing.Rectangle = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea
 
         ' This centres the window in the primary working area. For example, a height of 800 and a

@@ -3,7 +3,7 @@ Friend Module Module1
     ''' Every database call opens its own connection from this string, so shortcut.mdb must be in
     ''' the application's startup folder.
     ''' </summary>
-    Public strConn As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath.ToString & "\shortcut.mdb"
+    Public strConn As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\shortcut.mdb"
     Public category As String
     Public recipeNotes As String
     Public symbol As String

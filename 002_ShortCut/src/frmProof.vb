@@ -121,9 +121,9 @@ Partial Public Class frmProof
     'when print section
     Private Sub btnPrintSection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintSection.Click
         Dim msg As Integer
-        msg = MessageBox.Show(CStr("A report will now be printed showing all recipe within each section." & Chr(13) & Chr(10) & "Click 'OK' to continue, click 'Cancel' to cancel the print request."), "Report Printing", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
-        ' 1 is the value of DialogResult.OK; Cancel skips the whole print.
-        If msg = 1 Then
+        msg = MessageBox.Show("A report will now be printed showing all recipe within each section." & vbCrLf & "Click 'OK' to continue, click 'Cancel' to cancel the print request.", "Report Printing", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
+        ' Cancel skips the whole print.
+        If msg = DialogResult.OK Then
             Dim cursorChange As Cursor
             cursorChange = Cursor.Current
             Try
@@ -185,7 +185,7 @@ Partial Public Class frmProof
                 fileWriter = File.CreateText("recipe.txt")
                 While (dtr.Read())
                     'section
-                    s = CStr("Section: " & dtr(1) & " - " & dtr(2))
+                    s = "Section: " & dtr(1) & " - " & dtr(2)
                     fileWriter.WriteLine(s)
                     fileWriter.WriteLine("------------------------------------------------------------")
 
@@ -505,9 +505,9 @@ Partial Public Class frmProof
     'print all
     Private Sub btnPrintAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintAll.Click
         Dim msg As Integer
-        msg = MessageBox.Show(CStr("A report will now be printed showing all recipe within each section." & Chr(13) & Chr(10) & "Click 'OK' to continue, click 'Cancel' to cancel the print request."), "Report Printing", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
-        ' 1 is the value of DialogResult.OK; Cancel skips the whole print.
-        If msg = 1 Then
+        msg = MessageBox.Show("A report will now be printed showing all recipe within each section." & vbCrLf & "Click 'OK' to continue, click 'Cancel' to cancel the print request.", "Report Printing", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
+        ' Cancel skips the whole print.
+        If msg = DialogResult.OK Then
             Dim cursorChange As Cursor
             cursorChange = Cursor.Current
             Try

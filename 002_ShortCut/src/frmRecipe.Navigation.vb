@@ -42,7 +42,7 @@ Partial Public Class frmRecipe
                     ' it is included in GetChanges below.
                     Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                    Dim dt As New DataTable
+                    Dim dt As DataTable
                     dt = tbMultipart.GetChanges()
                     ' GetChanges returns Nothing when no row has changed, so the adapter is called
                     ' only when something differs.
@@ -72,7 +72,7 @@ Partial Public Class frmRecipe
 
                     Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                    Dim dt As New DataTable
+                    Dim dt As DataTable
                     dt = tbMultipart.GetChanges()
                     If Not dt Is Nothing Then
                         daMultipart.Update(dt)
@@ -107,7 +107,7 @@ Partial Public Class frmRecipe
 
                     Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                    Dim dt As New DataTable
+                    Dim dt As DataTable
                     dt = tbMultipart.GetChanges()
                     If Not dt Is Nothing Then
                         daMultipart.Update(dt)
@@ -224,7 +224,7 @@ CursoExit:
                             ' then .... they are saved to the multipart table
                             Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                            Dim dt As New DataTable
+                            Dim dt As DataTable
                             dt = tbMultipart.GetChanges()
                             If Not dt Is Nothing Then
                                 daMultipart.Update(dt)
@@ -242,7 +242,7 @@ CursoExit:
 
                         Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                        Dim dt As New DataTable
+                        Dim dt As DataTable
                         dt = tbMultipart.GetChanges()
                         If Not dt Is Nothing Then
                             daMultipart.Update(dt)
@@ -265,7 +265,7 @@ CursoExit:
 
                     Me.BindingContext(tbRecipe).EndCurrentEdit()
 
-                    Dim dt1 As New DataTable
+                    Dim dt1 As DataTable
                     dt1 = tbRecipe.GetChanges()
                     If Not dt1 Is Nothing Then
                         daRecipe.Update(dt1)
@@ -284,7 +284,7 @@ CursoExit:
 
                     Me.BindingContext(tbRecipe).EndCurrentEdit()
 
-                    Dim dt1 As New DataTable
+                    Dim dt1 As DataTable
                     dt1 = tbRecipe.GetChanges()
                     If Not dt1 Is Nothing Then
                         daRecipe.Update(dt1)
@@ -326,7 +326,7 @@ CursoExit:
                         ' then .... they are saved to the multipart table
                         Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                        Dim dt As New DataTable
+                        Dim dt As DataTable
                         dt = tbMultipart.GetChanges()
                         If Not dt Is Nothing Then
                             daMultipart.Update(dt)
@@ -344,7 +344,7 @@ CursoExit:
 
                     Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                    Dim dt As New DataTable
+                    Dim dt As DataTable
                     dt = tbMultipart.GetChanges()
                     If Not dt Is Nothing Then
                         daMultipart.Update(dt)
@@ -363,7 +363,7 @@ CursoExit:
 
                 Me.BindingContext(tbRecipe).EndCurrentEdit()
 
-                Dim dt1 As New DataTable
+                Dim dt1 As DataTable
                 dt1 = tbRecipe.GetChanges()
                 If Not dt1 Is Nothing Then
                     daRecipe.Update(dt1)
@@ -380,7 +380,7 @@ CursoExit:
 
                 Me.BindingContext(tbRecipe).EndCurrentEdit()
 
-                Dim dt1 As New DataTable
+                Dim dt1 As DataTable
                 dt1 = tbRecipe.GetChanges()
                 If Not dt1 Is Nothing Then
                     daRecipe.Update(dt1)
@@ -487,7 +487,7 @@ CursoExit:
 
                         Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                        Dim dt As New DataTable
+                        Dim dt As DataTable
                         dt = tbMultipart.GetChanges()
                         If Not dt Is Nothing Then
                             daMultipart.Update(dt)
@@ -507,7 +507,7 @@ CursoExit:
 
                     Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                    Dim dt As New DataTable
+                    Dim dt As DataTable
                     dt = tbMultipart.GetChanges()
                     If Not dt Is Nothing Then
                         daMultipart.Update(dt)
@@ -544,7 +544,7 @@ CursoExit:
             ' own.
             Me.BindingContext(tbRecipe).EndCurrentEdit()
 
-            Dim dt1 As New DataTable
+            Dim dt1 As DataTable
             dt1 = tbRecipe.GetChanges()
             If Not dt1 Is Nothing Then
                 daRecipe.Update(dt1)
@@ -584,7 +584,7 @@ CursoExit:
 
                         Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                        Dim dt As New DataTable
+                        Dim dt As DataTable
                         dt = tbMultipart.GetChanges()
                         If Not dt Is Nothing Then
                             daMultipart.Update(dt)
@@ -600,7 +600,7 @@ CursoExit:
 
                     Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                    Dim dt As New DataTable
+                    Dim dt As DataTable
                     dt = tbMultipart.GetChanges()
                     If Not dt Is Nothing Then
                         daMultipart.Update(dt)
@@ -618,7 +618,7 @@ CursoExit:
 
                 Me.BindingContext(tbRecipe).EndCurrentEdit()
 
-                Dim dt2 As New DataTable
+                Dim dt2 As DataTable
                 dt2 = tbRecipe.GetChanges()
                 If Not dt2 Is Nothing Then
                     daRecipe.Update(dt2)
@@ -638,7 +638,7 @@ CursoExit:
 
                 Me.BindingContext(tbRecipe).EndCurrentEdit()
 
-                Dim dt As New DataTable
+                Dim dt As DataTable
                 dt = tbRecipe.GetChanges()
                 If Not dt Is Nothing Then
                     daRecipe.Update(dt)

@@ -74,7 +74,7 @@ Partial Public Class frmRecipe
             ' handlers open the same name, so this must run before printing.
             swRecipe = System.IO.File.CreateText("recipe.txt")
 
-            Dim intA, intB, intC, intD, intE, intF, intG, intH, intI, intJ, intK, intL, intM, intN As Integer
+            Dim intA, intB, intC, intD, intE, intF, intG, intH, intI, intJ, intK, intL, intM As Integer
             Dim strIngredients() As String = Nothing
             With swRecipe
                 .WriteLine("")

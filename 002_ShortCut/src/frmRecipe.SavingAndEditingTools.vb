@@ -58,7 +58,6 @@ Partial Public Class frmRecipe
                                 ' changes.
                                 Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                                savedt = New DataTable
                                 savedt = tbMultipart.GetChanges()
                                 If Not savedt Is Nothing Then Me.daMultipart.Update(savedt)
                                 savedt.Dispose()
@@ -72,7 +71,6 @@ Partial Public Class frmRecipe
 
                             Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                            newdt = New DataTable
                             newdt = tbMultipart.GetChanges()
                             If Not newdt Is Nothing Then Me.daMultipart.Update(newdt)
                             newdt.Dispose()
@@ -90,7 +88,6 @@ Partial Public Class frmRecipe
 
                     Me.BindingContext(tbRecipe).EndCurrentEdit()
 
-                    dt = New DataTable
                     dt = tbRecipe.GetChanges()
                     If Not dt Is Nothing Then Me.daRecipe.Update(dt)
                     dt.Dispose()
@@ -108,7 +105,6 @@ Partial Public Class frmRecipe
 
                                 Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                                newdt = New DataTable
                                 newdt = tbMultipart.GetChanges()
                                 If Not newdt Is Nothing Then Me.daMultipart.Update(newdt)
                                 newdt.Dispose()
@@ -119,7 +115,7 @@ Partial Public Class frmRecipe
                             tbMultipart.Rows(multiID)("Method") = txtMethod.Text
                             Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                            Dim detaildt As New DataTable
+                            Dim detaildt As DataTable
                             detaildt = tbMultipart.GetChanges()
                             If Not detaildt Is Nothing Then Me.daMultipart.Update(detaildt)
                             detaildt.Dispose()
@@ -131,7 +127,6 @@ Partial Public Class frmRecipe
                         tbRecipe.Rows(rowID)("Submitter") = txtSubmitter.Text
 
                         Me.BindingContext(tbRecipe).EndCurrentEdit()
-                        dt = New DataTable
                         dt = tbRecipe.GetChanges()
                         If Not dt Is Nothing Then Me.daRecipe.Update(dt)
                         dt.Dispose()
@@ -144,7 +139,7 @@ Partial Public Class frmRecipe
                         tbRecipe.Rows(rowID)("Submitter") = txtSubmitter.Text
 
                         Me.BindingContext(tbRecipe).EndCurrentEdit()
-                        Dim dtm As New DataTable
+                        Dim dtm As DataTable
                         dtm = tbRecipe.GetChanges()
                         If Not dtm Is Nothing Then Me.daRecipe.Update(dtm)
                         dtm.Dispose()
@@ -438,7 +433,6 @@ Partial Public Class frmRecipe
                 Next
                 ' Sections are written before the recipe row, as in Exit_Click.
                 BindingContext(tbMultipart).EndCurrentEdit()
-                detaildt = New DataTable
                 detaildt = tbMultipart.GetChanges()
                 If Not detaildt Is Nothing Then daMultipart.Update(detaildt)
                 detaildt.Dispose()
@@ -449,7 +443,6 @@ Partial Public Class frmRecipe
             End If
 
             Me.BindingContext(tbRecipe).EndCurrentEdit()
-            newdt = New DataTable
             newdt = tbRecipe.GetChanges()
             If Not newdt Is Nothing Then Me.daRecipe.Update(newdt)
             newdt.Dispose()
@@ -514,7 +507,6 @@ Partial Public Class frmRecipe
 
     Private Sub SpellChecker1_ReplacedWord(ByVal sender As Object, ByVal e As NetSpell.SpellChecker.ReplaceWordEventArgs) Handles SpellChecker1.ReplacedWord
         Try
-            Dim ctl As String = sender.GetType().Name.ToString
             Dim start, len As Integer
             start = txtIngredients.SelectionStart
             len = txtIngredients.SelectionLength

@@ -38,12 +38,12 @@ Partial Public Class frmRecipe
             MysqlEmp = "SELECT id,CategoryID,Category FROM CusCategory ORDER BY CategoryID"
             Cmd = New OleDbCommand(MysqlEmp, Conn)
             Conn.Open()
-            rs = CType(Cmd.ExecuteReader, OleDbDataReader)
+            rs = Cmd.ExecuteReader
             If rs.HasRows Then
                 While rs.Read
                     ' ItemData holds the CusCategory id, the value CusRecipes.Category refers to,
                     ' not the CategoryID shown in the label.
-                    Me.listSection.Items.Add(New myList(CStr(rs(1) & " - " & rs(2)), CInt(rs(0))))
+                    Me.listSection.Items.Add(New myList(rs(1) & " - " & rs(2), CInt(rs(0))))
                 End While
             End If
             rs.Close()
@@ -70,14 +70,14 @@ Partial Public Class frmRecipe
             MysqlEmp = "SELECT id,Title FROM CusRecipes WHERE Category=" & id & " ORDER BY Sequency"
             Cmd = New OleDbCommand(MysqlEmp, Conn)
             Conn.Open()
-            rs = CType(Cmd.ExecuteReader, OleDbDataReader)
+            rs = Cmd.ExecuteReader
             If rs.HasRows Then
                 Dim n As Integer = 1
                 While rs.Read
                     ' The number shown is the position in the section, counted from 1, not the row
                     ' id; the delete and move boxes take these numbers, and ItemData maps them
                     ' back to the id.
-                    Me.listRecipe.Items.Add(New myList(CStr(n & " - " & rs(1)), CInt(rs(0))))
+                    Me.listRecipe.Items.Add(New myList(n & " - " & rs(1), CInt(rs(0))))
                     n = n + 1
                 End While
             End If
@@ -191,8 +191,8 @@ Partial Public Class frmRecipe
             Dim newstart As New frmStart()
             newstart.MdiParent = parentx
             ' The start form fills the parent's display area less 8 pixels each way.
-            newstart.Width = CInt(parentx.DisplayRectangle.Width - 8)
-            newstart.Height = CInt(parentx.DisplayRectangle.Height - 8)
+            newstart.Width = parentx.DisplayRectangle.Width - 8
+            newstart.Height = parentx.DisplayRectangle.Height - 8
             newstart.Show()
             Me.Close()
             Cursor.Current = sOld
@@ -307,7 +307,7 @@ Partial Public Class frmRecipe
                     ' removed at mSeq + 1. Example: move 5 before 2 gives mSeq 4, bSeq 1; insert
                     ' at 1, then remove index 5.
                     If mSeq > bSeq Then
-                        listRecipe.Items.Insert(bSeq, listRecipe.Items(CInt(mSeq)))
+                        listRecipe.Items.Insert(bSeq, listRecipe.Items(mSeq))
                         listRecipe.Items.RemoveAt(mSeq + 1)
 
                     Else
@@ -315,7 +315,7 @@ Partial Public Class frmRecipe
                         ' at bSeq - 1, just before the item that was at bSeq. Example: move 2
                         ' before 5 gives mSeq 1, bSeq 4; after the removal it sits at index 3,
                         ' ahead of the old number 5.
-                        listRecipe.Items.Insert(bSeq, listRecipe.Items(CInt(mSeq)))
+                        listRecipe.Items.Insert(bSeq, listRecipe.Items(mSeq))
                         listRecipe.Items.RemoveAt(mSeq)
                     End If
                     listRecipe.EndUpdate()
@@ -357,7 +357,7 @@ Partial Public Class frmRecipe
             If txtToSection.Text = "" Then Exit Sub
             ' Only the first character counts; it is uppercased, so "b" gives 66, the second
             ' section. Accepted letters run from A to the letter for the last section.
-            Dim Sec As Integer = CInt(Asc(txtToSection.Text.ToUpper.Trim))
+            Dim Sec As Integer = Asc(txtToSection.Text.ToUpper.Trim)
             If Sec < 65 OrElse Sec > (listSection.Items.Count + 64) Then
 
                 MessageBox.Show("Invalid section letter.")
@@ -377,9 +377,9 @@ Partial Public Class frmRecipe
                 ' The recipe to move is the 1-based number in the move box, turned into a list
                 ' index.
                 Dim recipeSeq As Integer = Integer.Parse(txtMoveRecipe.Text) - 1
-                Dim Sec As Integer = CInt(Asc(txtToSection.Text.ToUpper.Trim))
+                Dim Sec As Integer = Asc(txtToSection.Text.ToUpper.Trim)
                 Dim myL, myS As myList
-                myL = CType(listRecipe.Items(CInt(recipeSeq)), myList)
+                myL = CType(listRecipe.Items(recipeSeq), myList)
                 ' The letter maps to a section position: "A" is index 0, "C" is index 2, matching
                 ' the CategoryID order of the section list.
                 myS = CType(listSection.Items(Sec - 65), myList)
@@ -464,7 +464,7 @@ Partial Public Class frmRecipe
             rs = cmd.ExecuteReader
             While rs.Read
                 it = New ListViewItem
-                it.Text = CStr(CStr(rs(0) & " - ") & rs(1))
+                it.Text = rs(0) & " - " & rs(1)
                 it.SubItems.Add(rs(2))
                 ListView1.Items.Add(it)
             End While
@@ -504,8 +504,8 @@ Partial Public Class frmRecipe
          "Click 'OK' to continue, click 'Cancel' to cancel the print request.", "Report Printing", _
         MessageBoxButtons.OKCancel, MessageBoxIcon.Question, _
         MessageBoxDefaultButton.Button1, MessageBoxOptions.ServiceNotification)
-        ' 1 is DialogResult.OK; any other answer cancels the print.
-        If res <> 1 Then Exit Sub
+        ' Any answer but OK cancels the print.
+        If res <> DialogResult.OK Then Exit Sub
 
         sOld = Cursor.Current
         Try
@@ -563,7 +563,7 @@ Partial Public Class frmRecipe
                 While rs.Read
                     ' Section text is padded to 50 characters and the count right-aligned in 10; a
                     ' longer section label pushes its count to the right.
-                    str = CStr(CStr(rs(0) & " - ") & rs(1)).PadRight(50) + CStr(rs(2)).PadLeft(10)
+                    str = (rs(0) & " - " & rs(1)).PadRight(50) + CStr(rs(2)).PadLeft(10)
                     sw.WriteLine(str)
                 End While
                 rs.Close()

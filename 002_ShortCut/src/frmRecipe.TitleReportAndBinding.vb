@@ -15,7 +15,7 @@ Partial Public Class frmRecipe
                MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
 
         ' OK was clicked
-        If printOK = 1 Then
+        If printOK = DialogResult.OK Then
             CurrCursor = System.Windows.Forms.Cursor.Current
             Try
                 pageNum = 0
@@ -419,7 +419,6 @@ Partial Public Class frmRecipe
 
                 Me.BindingContext(tbRecipe).EndCurrentEdit()
 
-                dtC = New DataTable
                 dtC = tbRecipe.GetChanges()
                 If dtC IsNot Nothing Then
                     daRecipe.Update(dtC)
@@ -500,7 +499,6 @@ Partial Public Class frmRecipe
                 rw("Method") = IIf(txtMethod.Text <> "", txtMethod.Text, tbRecipe.Rows(rowID)("Method"))
                 tbMultipart.Rows.Add(rw)
 
-                dtC = New DataTable
                 dtC = tbMultipart.GetChanges()
                 If dtC IsNot Nothing Then
                     daMultipart.Update(dtC)
@@ -545,7 +543,6 @@ Partial Public Class frmRecipe
 
                     Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                    dtC = New DataTable
                     dtC = tbMultipart.GetChanges()
                     If dtC IsNot Nothing Then
                         daMultipart.Update(dtC)
@@ -562,7 +559,6 @@ Partial Public Class frmRecipe
 
                 Me.BindingContext(tbMultipart).EndCurrentEdit()
 
-                dtC = New DataTable
                 dtC = tbMultipart.GetChanges()
 
                 If dtC IsNot Nothing Then

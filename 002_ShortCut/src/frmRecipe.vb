@@ -1,4 +1,3 @@
-Imports XMLHandler.clsXMLIO
 Imports NetSpell.SpellChecker
 
 

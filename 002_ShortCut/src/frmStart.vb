@@ -193,8 +193,6 @@ Public Class frmStart
                         Call buildSum(tolRecipe)
                         ' With no section rows no summary was written, so none is offered.
                         If Not System.IO.File.Exists("summary.txt") Then Exit Try
-                        ' MessageBox.Show returns a DialogResult, and the value 1 tested below is
-                        ' DialogResult.OK.
                         Dim result As Integer = System.Windows.Forms.MessageBox.Show(tolRecipe & " recipes were copied to the diskette." + ControlChars.CrLf _
                         + ControlChars.CrLf + "A one page summary will now be printed showing the total number of recipes, the names of" + ControlChars.CrLf _
                         + "the typist(s) and proofreader(s), and divider/section information. This summary should be" + ControlChars.CrLf _
@@ -205,7 +203,7 @@ Public Class frmStart
                         System.Windows.Forms.MessageBoxOptions.DefaultDesktopOnly)
 
                         'if the user answers OK then print the summary report
-                        If result = 1 Then
+                        If result = DialogResult.OK Then
                             Dim doc As New System.Drawing.Printing.PrintDocument
                             Dim pdig As System.Windows.Forms.PrintDialog
                             Dim ev As System.Windows.Forms.DialogResult
