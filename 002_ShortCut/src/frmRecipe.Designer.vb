@@ -81,18 +81,23 @@ Partial Class frmRecipe
     Friend WithEvents txtSubmitter As System.Windows.Forms.TextBox
     Friend WithEvents lblMultiNum As System.Windows.Forms.Label
 
+    ' ID of category for which recipe details are being displayed
     Private categoryID As Integer
     Private recipeID As Integer
+    ' Index of row displayed
     Private rowID As Integer
+    ' Multipart index marker
     Private multiID As Integer
     Private pageNum As Integer
     Private srTitle As System.IO.StreamReader
     Private srTally As System.IO.StreamReader
     Private srRecipe As System.IO.StreamReader
     Private imgList As System.Windows.Forms.ImageList
+    ' DataTables to access recipes and Multiparts
     Private tbRecipe As System.Data.DataTable
     Private tbMultipart As System.Data.DataTable
     Private viewRecipe As System.Data.DataView
+    ' DataAdapters for table
     Private daRecipe As System.Data.OleDb.OleDbDataAdapter
     Private daMultipart As System.Data.OleDb.OleDbDataAdapter
     Private newRecipe As Boolean = False

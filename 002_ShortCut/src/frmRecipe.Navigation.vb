@@ -7,16 +7,6 @@ Option Explicit On
 Partial Public Class frmRecipe
     Inherits System.Windows.Forms.Form
 
-    ' ID of category for which recipe details are being displayed
-
-    ' Index of row displayed
-
-    ' Multipart index marker
-
-    ' DataTables to access recipes and Multiparts
-
-    ' DataAdapters for table
-
     Private Sub btnNextpart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNextpart.Click
         ' Event to add further parts if multipart recipe
         Dim curs As Cursor = Cursor.Current
