@@ -26,10 +26,7 @@ Partial Public Class Form1
         Dim sOp As String = sArgs(2).ToLower
         Dim sArg3 As String = sArgs(3)
         Dim sArg4 As String = sArgs(4)
-        Dim sArg5 As String = ""
         Dim sFile As String
-        Dim sValue As String = ""
-        Dim lVal As Long = 0
         Dim wArea As System.Drawing.Rectangle = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea
 
         ' This centres the window in the primary working area. For example, a height of 800 and a
@@ -47,7 +44,7 @@ Partial Public Class Form1
         Select Case sAction
             Case "i"
                 Me.Label2.Text = "Install New Files ..."
-                Do_Install_Graphics_Files(sArg3, sArg4)
+                Do_Install_Files(sArg3, sArg4)
                 Me.Label2.Text = "New Files Installed."
             Case "u"
                 If sOp.Length > 0 Then
@@ -122,7 +119,7 @@ Partial Public Class Form1
 
     End Function
 
-    Private Sub Do_Install_Graphics_Files(ByVal wSrc As String, ByVal wTgt As String)
+    Private Sub Do_Install_Files(ByVal wSrc As String, ByVal wTgt As String)
         ' The paths are joined as given, so both folders must end with a separator. An existing
         ' target file is overwritten.
         System.IO.File.Copy(wSrc & "ShortCut.exe", wTgt & "ShortCut.exe", True)

@@ -34,9 +34,9 @@ Partial Public Class frmRecipe
             Dim Cmd As OleDbCommand
             Dim Conn As OleDbConnection = New OleDbConnection(strConn)
             Dim rs As OleDbDataReader
-            Dim MysqlEmp As String
-            MysqlEmp = "SELECT id,CategoryID,Category FROM CusCategory ORDER BY CategoryID"
-            Cmd = New OleDbCommand(MysqlEmp, Conn)
+            Dim SQL As String
+            SQL = "SELECT id,CategoryID,Category FROM CusCategory ORDER BY CategoryID"
+            Cmd = New OleDbCommand(SQL, Conn)
             Conn.Open()
             rs = Cmd.ExecuteReader
             If rs.HasRows Then
@@ -65,10 +65,10 @@ Partial Public Class frmRecipe
             Dim Cmd As OleDbCommand
             Dim Conn As OleDbConnection = New OleDbConnection(strConn)
             Dim rs As OleDbDataReader
-            Dim MysqlEmp As String
+            Dim SQL As String
             ' Sequency sets the display order within a section.
-            MysqlEmp = "SELECT id,Title FROM CusRecipes WHERE Category=" & id & " ORDER BY Sequency"
-            Cmd = New OleDbCommand(MysqlEmp, Conn)
+            SQL = "SELECT id,Title FROM CusRecipes WHERE Category=" & id & " ORDER BY Sequency"
+            Cmd = New OleDbCommand(SQL, Conn)
             Conn.Open()
             rs = Cmd.ExecuteReader
             If rs.HasRows Then
@@ -98,9 +98,9 @@ Partial Public Class frmRecipe
         Try
             Dim Cmd As OleDbCommand
             Dim Conn As OleDbConnection = New OleDbConnection(strConn)
-            Dim MysqlEmp As String
-            MysqlEmp = "DELETE FROM CusRecipes WHERE id=" & id
-            Cmd = New OleDbCommand(MysqlEmp, Conn)
+            Dim SQL As String
+            SQL = "DELETE FROM CusRecipes WHERE id=" & id
+            Cmd = New OleDbCommand(SQL, Conn)
             Conn.Open()
             Cmd.ExecuteNonQuery()
             Conn.Close()
