@@ -446,8 +446,7 @@ Partial Public Class frmRecipe
             txtSubmitter.Focus()
             txtSubmitter.SelectionLength = 0
         End If
-        Dim value As New Point(CursorPoint.X, CursorPoint.Y)
-        Cursor.Position = value
+        Cursor.Position = CursorPoint
     End Sub
 
 #End Region
